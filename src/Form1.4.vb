@@ -400,7 +400,7 @@ Partial Public Class Form1
     End Sub
 
 
-    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         Dim ом As System.Reflection.Assembly
         ом = System.Reflection.Assembly.GetExecutingAssembly()
