@@ -25,7 +25,7 @@ Partial Public Class Form1
         ' Scans the map for [POLYLINE] and [POLYGON] blocks with more than one Data line and logs
         ' them. With CheckBox1 checked it also retypes them and saves the map to the path in
         ' TextBox9.
-        If Me.TextBox1.Text = "" And Me.TextBox1.Text = "" Then
+        If Me.TextBox1.Text = "" Or Me.TextBox2.Text = "" Then
             MsgBox("Укажите пути к файлам!")
             Exit Sub
         End If

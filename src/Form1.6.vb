@@ -43,8 +43,7 @@ Partial Public Class Form1
         Dim DateTime1 As Date
         Dim DateTime2 As Date
 
-        ' The run stops here only when both paths are empty.
-        If Me.TextBox27.Text = "" And Me.TextBox26.Text = "" Then
+        If Me.TextBox27.Text = "" Or Me.TextBox26.Text = "" Then
             MsgBox("Укажите пути к файлам!")
             Exit Sub
         End If

@@ -263,8 +263,8 @@ Partial Public Class Form1
         outs = retext.Split(vbCr)
         ' In a CRLF file \s takes the CR at the end of each RoadID line and vbCrLf adds one more,
         ' so each reported line holds two CRs and the piece count is halved. With no duplicates
-        ' Split gives one piece, and 0.5 rounds to 0, so no log is written.
-        i = outs.Length / 2
+        ' Split gives one piece, and 1 \ 2 is 0, so no log is written.
+        i = outs.Length \ 2
         ProgressBar1.Value = 3
 
         ' When nothing is found, an existing file at the log path is left as it was; otherwise it
