@@ -36,6 +36,7 @@ Public Class StartTests
         Using form = NewForm()
             form.TextBox23.Text = ""
             form.CheckBox27.Checked = True
+            form.TextBox1.Text = Out("none.mp")
             Assert.Equal("Укажите пути к файлам!", Click(form, form.TabPage1, form.Button3))
             Assert.Equal("Укажите пути к файлам!", Click(form, form.TabPage7, form.Button37))
             Assert.Equal("Укажите путь к файлу mp!", Click(form, form.TabPage8, form.Button42))
