@@ -123,27 +123,29 @@ Partial Public Class Form1
 
                             ' Разносим по слоям
                             If plugroup1 = "[POLYLINE]" And (Trim(strs1(0)) <> "") And (CInt(Trim(strs1(1))) <> 0) And (CInt(Trim(strs1(2))) >= CInt(Trim(strs1(1)))) Then
-                                ' Only the first block of this type found from offset b is
-                                ' rewritten here. Rules whose To is below From are skipped, e.g.
+                                ' Every block of this type is rewritten, as in the [POLYGON]
+                                ' branch below. Rules whose To is below From are skipped, e.g.
                                 ' "0x0016,2,1".
-                                a = mapgps.IndexOf("[POLYLINE]" & vbCrLf & "Type=" & Trim(strs1(0)) & vbCrLf, b)
-                                If a > 0 Then
-                                    ' Every object block must close with [END]. If none follows,
-                                    ' IndexOf gives -1 and Substring throws. proba runs from the
-                                    ' header up to, not including, [END].
-                                    b = mapgps.IndexOf("[END]", a)
-                                    proba = mapgps.Substring(a, CType(b - a, Integer))
-                                    ' Each Data0= in the block becomes DataN= with N the rule's
-                                    ' From level. For example, rule "0x0016,1,3" gives Data1= and
-                                    ' EndLevel=3.
-                                    zamena = proba.Replace("Data0=", "Data" & Trim(strs1(1)) & "=")
-                                    zamena = zamena.Replace("[POLYLINE]" & vbCrLf & "Type=" & Trim(strs1(0)) & vbCrLf, "[POLYLINE]" & vbCrLf & "Type=" & Trim(strs1(0)) & vbCrLf & "EndLevel=" & Trim(strs1(2)) & vbCrLf)
-                                    ' Replace swaps every occurrence of the exact block text, so
-                                    ' identical copies elsewhere in the map change too. The
-                                    ' rewritten block is longer, so the old [END] offset in b now
-                                    ' falls inside it.
-                                    mapgps = mapgps.Replace(proba, zamena)
-                                End If
+                                While a > 0 And b > 0
+                                    a = mapgps.IndexOf("[POLYLINE]" & vbCrLf & "Type=" & Trim(strs1(0)) & vbCrLf, b)
+                                    If a > 0 Then
+                                        ' Every object block must close with [END]. If none follows,
+                                        ' IndexOf gives -1 and Substring throws. proba runs from the
+                                        ' header up to, not including, [END].
+                                        b = mapgps.IndexOf("[END]", a)
+                                        proba = mapgps.Substring(a, CType(b - a, Integer))
+                                        ' Each Data0= in the block becomes DataN= with N the rule's
+                                        ' From level. For example, rule "0x0016,1,3" gives Data1= and
+                                        ' EndLevel=3.
+                                        zamena = proba.Replace("Data0=", "Data" & Trim(strs1(1)) & "=")
+                                        zamena = zamena.Replace("[POLYLINE]" & vbCrLf & "Type=" & Trim(strs1(0)) & vbCrLf, "[POLYLINE]" & vbCrLf & "Type=" & Trim(strs1(0)) & vbCrLf & "EndLevel=" & Trim(strs1(2)) & vbCrLf)
+                                        ' Replace swaps every occurrence of the exact block text, so
+                                        ' identical copies elsewhere in the map change too. The
+                                        ' rewritten block is longer, so the old [END] offset in b now
+                                        ' falls inside it.
+                                        mapgps = mapgps.Replace(proba, zamena)
+                                    End If
+                                End While
                             End If
 
                             If plugroup1 = "[POLYGON]" And (Trim(strs1(0)) <> "") And (CInt(Trim(strs1(1))) <> 0) And (CInt(Trim(strs1(2))) >= CInt(Trim(strs1(1)))) Then
@@ -164,14 +166,16 @@ Partial Public Class Form1
                             End If
 
                             If plugroup1 = "[POI]" And (Trim(strs1(0)) <> "") And (CInt(Trim(strs1(1))) <> 0) And (CInt(Trim(strs1(2))) >= CInt(Trim(strs1(1)))) Then
-                                a = mapgps.IndexOf("[POI]" & vbCrLf & "Type=" & Trim(strs1(0)) & vbCrLf, b)
-                                If a > 0 Then
-                                    b = mapgps.IndexOf("[END]", a)
-                                    proba = mapgps.Substring(a, CType(b - a, Integer))
-                                    zamena = proba.Replace("Data0=", "Data" & Trim(strs1(1)) & "=")
-                                    zamena = zamena.Replace("[POI]" & vbCrLf & "Type=" & Trim(strs1(0)) & vbCrLf, "[POI]" & vbCrLf & "Type=" & Trim(strs1(0)) & vbCrLf & "EndLevel=" & Trim(strs1(2)) & vbCrLf)
-                                    mapgps = mapgps.Replace(proba, zamena)
-                                End If
+                                While a > 0 And b > 0
+                                    a = mapgps.IndexOf("[POI]" & vbCrLf & "Type=" & Trim(strs1(0)) & vbCrLf, b)
+                                    If a > 0 Then
+                                        b = mapgps.IndexOf("[END]", a)
+                                        proba = mapgps.Substring(a, CType(b - a, Integer))
+                                        zamena = proba.Replace("Data0=", "Data" & Trim(strs1(1)) & "=")
+                                        zamena = zamena.Replace("[POI]" & vbCrLf & "Type=" & Trim(strs1(0)) & vbCrLf, "[POI]" & vbCrLf & "Type=" & Trim(strs1(0)) & vbCrLf & "EndLevel=" & Trim(strs1(2)) & vbCrLf)
+                                        mapgps = mapgps.Replace(proba, zamena)
+                                    End If
+                                End While
                             End If
                         End If
                     End If

@@ -86,7 +86,8 @@ Public Class TypesTests
         Using form = NewForm()
             form.TextBox15.Text = Map("layers.mp",
                 "[POLYLINE]|Type=0x1|EndLevel=1|Data1=(1.0,1.0),(1.1,1.1)",
-                "[POLYLINE]|Type=0x16|Data0=(2.0,2.0),(2.1,2.1)")
+                "[POLYLINE]|Type=0x16|Data0=(2.0,2.0),(2.1,2.1)",
+                "[POLYLINE]|Type=0x16|Data0=(3.0,3.0),(3.1,3.1)")
             form.TextBox16.Text = Path.Combine(Application.StartupPath, "layer.cfg")
             form.TextBox14.Text = Out("layers_Layer.mp")
             form.CheckBox19.Checked = True
@@ -95,6 +96,7 @@ Public Class TypesTests
             Assert.Contains("|Levels=3|Level0=24|Level1=22|Level2=20|Zoom0=0|Zoom1=1|Zoom2=2|[END-IMG ID]|", spread)
             Assert.Contains("|[POLYLINE]|Type=0x1|EndLevel=2|Data0=(1.0,1.0),(1.1,1.1)|[END]|", spread)
             Assert.Contains("|[POLYLINE]|Type=0x16|EndLevel=2|Data1=(2.0,2.0),(2.1,2.1)|[END]|", spread)
+            Assert.Contains("|[POLYLINE]|Type=0x16|EndLevel=2|Data1=(3.0,3.0),(3.1,3.1)|[END]|", spread)
         End Using
     End Sub
 End Class
