@@ -11,7 +11,7 @@ Partial Public Class Form1
     Friend WithEvents FolderBrowserDialog1 As System.Windows.Forms.FolderBrowserDialog
 
     Private Sub Button11_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button11.Click
-        If TextBox7.Text = "" And TextBox8.Text = "" Then
+        If TextBox7.Text = "" Or TextBox8.Text = "" Then
             MsgBox("Укажите путь для сохранения файла!")
             Exit Sub
         End If
@@ -72,9 +72,9 @@ Partial Public Class Form1
         Tag = ""
 
 
-        ' The loop stops one element short of the end of cfg2, so the config's last line is never
-        ' read. A config that ends with a line break loses only the empty string after it.
-        For i3 = 0 To UBound(cfg2) - 1 Step 1
+        ' Every line of cfg2 is read. The empty string after a final line break is skipped by the
+        ' checks below.
+        For i3 = 0 To UBound(cfg2) Step 1
 
             ' Lines that start with ";" are config comments. Every other line is either a section
             ' header or an entry for the current section.

@@ -43,6 +43,7 @@ Public Class StartTests
             Assert.Equal("Укажите путь к файлу mp!", Click(form, form.TabPage9, form.Button45))
             Assert.Equal("Укажите пути к файлам!", Click(form, form.TabPage13, form.Button65))
             Assert.Equal("Укажите пути к файлам!", Click(form, form.TabPage12, form.Button60))
+            form.TextBox8.Text = Out("none.mp")
             Assert.Equal("Укажите путь для сохранения файла!", Click(form, form.TabPage3, form.Button11))
             Assert.Equal("Укажите путь к лог файлу!", Click(form, form.TabPage3, form.Button69))
             Assert.Equal("Укажите путь к файлу mp!", Click(form, form.TabPage2, form.Button6))

@@ -20,7 +20,9 @@ Public Class TypesTests
     <Fact>
     Public Sub TypesSwapsLinesAndPolygonsAndRemovesRouteNodes()
         Using form = NewForm()
-            form.TextBox23.Text = Write("swap.cfg", "[CHNLIN2POL]|0x4=0x5|[CHNPOL2LIN]|0x2=0x20|[DELROUTE]|0x14 ;Железная дорога")
+            ' The config ends in its [DELROUTE] rule, with no line break after it.
+            File.WriteAllText(Out("swap.cfg"), "[CHNLIN2POL]|0x4=0x5|[CHNPOL2LIN]|0x2=0x20|[DELROUTE]|0x14 ;Железная дорога".Replace("|", vbCrLf))
+            form.TextBox23.Text = Out("swap.cfg")
             form.TextBox8.Text = Map("swap.mp",
                 "[POLYLINE]|Type=0x4|Data0=(1.0,1.0),(1.1,1.1),(1.2,1.0)",
                 "[POLYGON]|Type=0x2|Data0=(2.0,2.0),(2.1,2.1),(2.2,2.0)",
