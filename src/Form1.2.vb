@@ -540,8 +540,9 @@ Partial Public Class Form1
         OpenFileDialog1.Filter = "MP files (*.mp)|*.mp|TXT files (*.txt)|*.txt|All files (*.*)|*.*"
         OpenFileDialog1.ShowDialog()
         Me.TextBox8.Text = OpenFileDialog1.FileName
-        ' The output name is derived from the input with the same whole-path ".mp" replacement.
-        Me.TextBox7.Text = Replace(OpenFileDialog1.FileName, ".mp", "_ConvTYP.mp")
+        ' The output name is the input's name without its extension plus _ConvTYP.mp, so it never
+        ' is the input itself.
+        Me.TextBox7.Text = System.IO.Path.ChangeExtension(OpenFileDialog1.FileName, Nothing) & "_ConvTYP.mp"
 
     End Sub
 

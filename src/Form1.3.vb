@@ -95,20 +95,20 @@ Partial Public Class Form1
                         Dim numb As String() = Split(cfg2(i3), ";")
                         Dim knob As String() = Split(Trim(numb(0)), "=")
                         ' Replacements match only where the header is directly followed by its
-                        ' Type line. PL241, PL241polig and LN241 count config entries applied, not
-                        ' objects changed.
+                        ' whole Type line, so Type=0x4 does not hit Type=0x46. PL241, PL241polig and
+                        ' LN241 count config entries applied, not objects changed.
                         If Tag = "[POLYLINE]" And knob(0) <> "" Then
-                            MainFile = Replace(MainFile, "[POLYLINE]" & vbCrLf & "Type=" & Trim(knob(0)), "[POLYLINE]" & vbCrLf & "Type=" & Trim(knob(1)))
+                            MainFile = Replace(MainFile, "[POLYLINE]" & vbCrLf & "Type=" & Trim(knob(0)) & vbCrLf, "[POLYLINE]" & vbCrLf & "Type=" & Trim(knob(1)) & vbCrLf)
                             PL241 = PL241 + 1
                         End If
 
                         If Tag = "[POLYGON]" And knob(0) <> "" Then
-                            MainFile = Replace(MainFile, "[POLYGON]" & vbCrLf & "Type=" & Trim(knob(0)), "[POLYGON]" & vbCrLf & "Type=" & Trim(knob(1)))
+                            MainFile = Replace(MainFile, "[POLYGON]" & vbCrLf & "Type=" & Trim(knob(0)) & vbCrLf, "[POLYGON]" & vbCrLf & "Type=" & Trim(knob(1)) & vbCrLf)
                             PL241polig = PL241polig + 1
                         End If
 
                         If Tag = "[POI]" And knob(0) <> "" Then
-                            MainFile = Replace(MainFile, "[POI]" & vbCrLf & "Type=" & Trim(knob(0)), "[POI]" & vbCrLf & "Type=" & Trim(knob(1)))
+                            MainFile = Replace(MainFile, "[POI]" & vbCrLf & "Type=" & Trim(knob(0)) & vbCrLf, "[POI]" & vbCrLf & "Type=" & Trim(knob(1)) & vbCrLf)
                             LN241 = LN241 + 1
                         End If
 
@@ -231,10 +231,12 @@ Partial Public Class Form1
                             Label18.Refresh()
                             Label18.Text = "Ищем линии с узлами..."
                             ' IndexOf is 0-based here, unlike the InStr loop above. All matching
-                            ' blocks are collected first, and MainFile is only changed after they
-                            ' have all been cleaned.
+                            ' blocks of this entry are collected first, and MainFile is only changed
+                            ' after they have all been cleaned.
+                            secarray.Clear()
+                            nodarr.Clear()
                             While start1 > 0 And end1 > 0
-                                If end1 > 0 Then start1 = MainFile.IndexOf("[POLYLINE]" & vbCrLf & "Type=" & Trim(delidtyp), start1 + 1)
+                                If end1 > 0 Then start1 = MainFile.IndexOf("[POLYLINE]" & vbCrLf & "Type=" & Trim(delidtyp) & vbCrLf, start1 + 1)
                                 If start1 > 0 Then
                                     end1 = MainFile.IndexOf("[END]", start1 + 1)
                                     secarray.Add(MainFile.Substring(start1, end1 - start1 + 5))
@@ -252,14 +254,14 @@ Partial Public Class Form1
                                 end1 = 1
                                 While start1 > 0 And end1 > 0
                                     Dim nod As String = ""
-                                    ' Every line containing "Nod" is removed, together with its
-                                    ' CRLF (+2). The loop repeats until none is left in the block.
-                                    If end1 > 0 Then start1 = ppp1.IndexOf("Nod")
+                                    ' Every line starting with "Nod" is removed, together with the
+                                    ' CRLF before it. The loop repeats until none is left in the block.
+                                    If end1 > 0 Then start1 = ppp1.IndexOf(vbCrLf & "Nod")
                                     If start1 > 0 Then
                                         end1 = ppp1.IndexOf(vbCrLf, start1 + 1)
-                                        nod = ppp1.Substring(start1, end1 - start1 + 2)
+                                        nod = ppp1.Substring(start1, end1 - start1)
 
-                                        ppp1 = ppp1.Remove(start1, end1 - start1 + 2)
+                                        ppp1 = ppp1.Remove(start1, end1 - start1)
                                     End If
                                 End While
 

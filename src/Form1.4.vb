@@ -107,6 +107,7 @@ Partial Public Class Form1
                     If CheckBox8.Checked = True Then
 
                         dd = dd + 1
+                        postcod = ""
 
                         ' Latitude and longitude are taken by attribute position, not by name, so
                         ' the file must list lat before lon with no other attribute ahead of them.
@@ -115,13 +116,13 @@ Partial Public Class Form1
 
                         For k = 0 To xmlnode.ChildNodes.Count.ToString() - 1
                             If xmlnode.ChildNodes(k).Name = "name" Then
-                                ' The name text ends the record with vbCrLf. postcod keeps it as
-                                ' the label of the mp POI section.
-                                cont = cont + xmlnode.ChildNodes(k).ChildNodes(0).Value & vbCrLf
+                                ' The name text ends the record. postcod keeps it as the label of
+                                ' the mp POI section; a waypoint without a name gets an empty one.
+                                cont = cont + xmlnode.ChildNodes(k).ChildNodes(0).Value
                                 postcod = xmlnode.ChildNodes(k).ChildNodes(0).Value
                             End If
                         Next
-                        s = s + cont
+                        s = s + cont & vbCrLf
                         ' Each waypoint becomes a Polish-format POI section. A name Home at 55.75,
                         ' 37.61 gives "[POI]", "Type=0x1704", "Label=Home", "Data0=(55.75,37.61)",
                         ' "[END]" and a blank line.
@@ -149,14 +150,13 @@ Partial Public Class Form1
 
                         m1 = 0
 
-                        ' Base day for the day count; it is the OLE Automation date origin. CDate
-                        ' parses this literal with the current culture, so that culture must read
-                        ' the day first.
-                        d2 = CDate("30.12.1899 00:00:00")
+                        ' Base day for the day count; it is the OLE Automation date origin.
+                        d2 = DateSerial(1899, 12, 30)
 
                         Dim tpt As Integer
 
-                        For s1 = 0 To xmlnode.ChildNodes.Count.ToString() - 1
+                        ' Child 0 is the name, so the points are read once, from child 1.
+                        For s1 = 1 To xmlnode.ChildNodes.Count.ToString() - 1
 
                             For p1 = 0 To xmlnode.ChildNodes(s1).ChildNodes.Count.ToString() - 1
 
@@ -175,10 +175,9 @@ Partial Public Class Form1
                                     dArray0 = Split(dArray1(0), "-")
                                     dArray2 = Split(Replace(dArray1(1), "Z", ""), ":")
 
-                                    ' Rebuilt as day.month.year and parsed by CDate under the
-                                    ' current culture. On a month-first culture the day and month
-                                    ' swap, or the parse fails.
-                                    d = CDate(dArray0(2) & "." & dArray0(1) & "." & dArray0(0))
+                                    ' The date is built from its year, month and day numbers, so it
+                                    ' does not depend on the current culture.
+                                    d = DateSerial(dArray0(0), dArray0(1), dArray0(2))
                                     d6 = CDate(d & " " & dArray2(0) & ":" & dArray2(1) & ":" & dArray2(2))
                                     d7 = CDate(d & " 00:00:00")
 
@@ -193,10 +192,9 @@ Partial Public Class Form1
                                     ' 8*3600 + 30*60 + 15 = 30615.
                                     tek = CInt(DateDiff("s", d7, d6))
 
-                                    ' Day count, a dot, then the raw second count. With te = 41000
-                                    ' and tek = 30615 this gives "41000.30615", and a time of
-                                    ' 00:05:00 gives ".300".
-                                    ds = CStr(te) + "." + CStr(tek)
+                                    ' Day count plus the fraction of the day, with a dot. With te =
+                                    ' 41000 and tek = 43200 this gives "41000.5".
+                                    ds = Replace(CStr(te + tek / 86400), ",", ".")
 
                                 Else
                                     ' Three empty fields after the altitude keep the column count
@@ -211,18 +209,19 @@ Partial Public Class Form1
                                 If m1 = 1 Then
                                     gpxtr = gpxtr + Replace(xmlnode.ChildNodes(1).ChildNodes(p1).Attributes(0).Value, ",", ".") + "," + Replace(xmlnode.ChildNodes(1).ChildNodes(p1).Attributes(1).Value, ",", ".") + ","
                                     ' Metres to feet, matching the "Altitude is in Feet" header.
-                                    ' An ele of 100 gives 328.08693, which rounds to 328.
-                                    ' Math.Round rounds halves to even.
-                                    gpxtr = gpxtr + "1," + Replace(CStr(Math.Round(xmlnode.ChildNodes(1).ChildNodes(p1).ChildNodes(0).ChildNodes(0).Value * 3.2808693)), ",", ".") + "," + ds + "," & df & vbCrLf
+                                    ' An ele of 100 gives 328.08693, which rounds to 328. Val reads
+                                    ' the ele's dot decimal in any culture. Math.Round rounds halves
+                                    ' to even.
+                                    gpxtr = gpxtr + "1," + Replace(CStr(Math.Round(Val(xmlnode.ChildNodes(1).ChildNodes(p1).ChildNodes(0).ChildNodes(0).Value) * 3.2808693)), ",", ".") + "," + ds + "," & df & vbCrLf
 
                                 Else
                                     gpxtr = gpxtr + Replace(xmlnode.ChildNodes(1).ChildNodes(p1).Attributes(0).Value, ",", ".") + "," + Replace(xmlnode.ChildNodes(1).ChildNodes(p1).Attributes(1).Value, ",", ".") + ","
-                                    gpxtr = gpxtr + "0," + Replace(CStr(Math.Round(xmlnode.ChildNodes(1).ChildNodes(p1).ChildNodes(0).ChildNodes(0).Value * 3.2808693)), ",", ".") + "," + ds + "," & df & vbCrLf
+                                    gpxtr = gpxtr + "0," + Replace(CStr(Math.Round(Val(xmlnode.ChildNodes(1).ChildNodes(p1).ChildNodes(0).ChildNodes(0).Value) * 3.2808693)), ",", ".") + "," + ds + "," & df & vbCrLf
 
                                 End If
 
                             Next p1
-                            tpt = p1 + 1
+                            tpt = p1
 
                         Next s1
 
@@ -416,10 +415,10 @@ Partial Public Class Form1
         Dim egist As Boolean
         cont = ""
         tmpstr = ""
-        ' The relative name resolves against the current directory, which is not always
-        ' Application.StartupPath. An existing file is never overwritten, so user edits survive,
-        ' and a deleted file is recreated with these defaults.
-        egist = My.Computer.FileSystem.FileExists("changetyp.cfg")
+        ' The file is kept in Application.StartupPath, where the utility reads it. An existing file
+        ' is never overwritten, so user edits survive, and a deleted file is recreated with these
+        ' defaults.
+        egist = My.Computer.FileSystem.FileExists(Application.StartupPath + "\changetyp.cfg")
         If egist = False Then
 
             cont = "; mpUtilities утилита Типы" & vbCrLf & _
@@ -539,12 +538,12 @@ Partial Public Class Form1
                    ";0x46 ;Забор"
 
 
-            My.Computer.FileSystem.WriteAllText("changetyp.cfg", cont, False, System.Text.Encoding.Default)
+            My.Computer.FileSystem.WriteAllText(Application.StartupPath + "\changetyp.cfg", cont, False, System.Text.Encoding.Default)
 
         End If
 
         ' Same rule as for changetyp.cfg: the file is written only when it is missing.
-        egist = My.Computer.FileSystem.FileExists("perevod.cfg")
+        egist = My.Computer.FileSystem.FileExists(Application.StartupPath + "\perevod.cfg")
         If egist = False Then
             ' Items in paired lines line up by position. For example, ua lists І,і,Ї,ї and en
             ' gives I,i,I,i for them.
@@ -560,7 +559,7 @@ Partial Public Class Form1
                                        "ruenLow=a,b,v,g,d,e,jo,zh,z,i,j,k,l,m,n,o,p,r,s,t,u,f,h,c,ch,sh,shh,`,y,`,eh,yu,ya,i,i,e,g,A,B,V,G,D,E,Jo,Zh,Z,I,J,K,L,M,N,O,P,R,S,T,U,F,H,C,Ch,Sh,Shh,`,Y,`,Eh,Yu,Ya,I,I,E,G"
 
 
-            My.Computer.FileSystem.WriteAllText("perevod.cfg", tmpstr, False, System.Text.Encoding.Default)
+            My.Computer.FileSystem.WriteAllText(Application.StartupPath + "\perevod.cfg", tmpstr, False, System.Text.Encoding.Default)
         End If
 
 

@@ -5,9 +5,8 @@ Partial Public Class Form1
         OpenFileDialog1.Filter = "MP files (*.mp)|*.mp|TXT files (*.txt)|*.txt|All files (*.*)|*.*"
         OpenFileDialog1.ShowDialog()
         TextBox27.Text = OpenFileDialog1.FileName
-        ' Replace changes every ".mp" in the path, case-sensitively. A name without ".mp" is left
-        ' as it is.
-        TextBox26.Text = Replace(OpenFileDialog1.FileName, ".mp", "_LogLINE.txt")
+        ' The log is named after the map without its extension, so it never is the map itself.
+        TextBox26.Text = System.IO.Path.ChangeExtension(OpenFileDialog1.FileName, Nothing) & "_LogLINE.txt"
     End Sub
 
     Private Sub Button38_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button38.Click
@@ -147,6 +146,7 @@ Partial Public Class Form1
                                     linemp = stroklin.Length
 
                                     If Me.CheckBox13.Checked = True Then
+                                        allchet = allchet + 1
                                         strtyp = InStr(1, stroklin, vbCrLf & "Type=")
                                         If strtyp <= 0 Then
                                             ' A block without a Type line stays in the log but is
@@ -180,9 +180,10 @@ Partial Public Class Form1
                                             Exit For
                                         End If
                                     Else
-                                        ' A line is counted once per Data line over the limit, and
-                                        ' only while type changing is off.
+                                        ' A block is logged and counted once, for its first Data
+                                        ' line over the limit.
                                         allchet = allchet + 1
+                                        Exit For
                                     End If
                                 End If
                             End If
@@ -203,6 +204,7 @@ Partial Public Class Form1
                                 linemp = stroklin.Length
 
                                 If Me.CheckBox13.Checked = True Then
+                                    allchet = allchet + 1
                                     strtyp = InStr(1, stroklin, vbCrLf & "Type=")
                                     If strtyp <= 0 Then
                                         Exit For
@@ -220,6 +222,7 @@ Partial Public Class Form1
                                     End If
                                 Else
                                     allchet = allchet + 1
+                                    Exit For
                                 End If
                             End If
                         End If
@@ -421,13 +424,15 @@ Partial Public Class Form1
                     ' Each chunk is cut at the first CRLF at or after the target offset, so no
                     ' line is split between chunks.
                     appk = filespath.IndexOf(vbCrLf, potun)
+                    ' A map without a final line break ends its last chunk at its end.
+                    If appk < 0 Then appk = dljboll4 - 2
                     If appk > 0 Then
                         ' The + 2 keeps the CRLF, and the next chunk begins right after it.
                         linelops2 = filespath.Substring(potu1, appk - potu1 + 2)
-                        kolvosecsch = Me.TextBox29.Text
-                        kolvosecpl = Me.TextBox29.Text
+                        kolvosecsch = Val(Me.TextBox29.Text)
+                        kolvosecpl = Val(Me.TextBox29.Text)
                         ' An empty or zero start value begins numbering at 1.
-                        If Me.TextBox29.Text = "" Or Me.TextBox29.Text = 0 Then
+                        If Me.TextBox29.Text = "" OrElse Me.TextBox29.Text = 0 Then
                             kolvosecpl = 1
                         End If
                         ' A NodesN= line directly before [END] is dropped from the chunk before
@@ -443,24 +448,25 @@ Partial Public Class Form1
                             NomerModema = dljboll3
                             If sssp <> kolvosecpl Then
                                 ' Old IDs are replaced in ascending order, and the i-th smallest
-                                ' becomes start + i. With distinct IDs and a start no larger than
-                                ' the smallest old ID, each new number is below every old ID still
-                                ' waiting, so no value is rewritten twice. For example, 5, 9 and
-                                ' 12 from start 1 become 1, 2 and 3.
-                                linelops2 = System.Text.RegularExpressions.Regex.Replace(linelops2, "(?<nodrn>Nod(\d*)=(\d*),)" & sssp & "(?<nodkn>(,))", "${nodrn}" & kolvosecpl & "${nodkn}")
+                                ' becomes start + i. For example, 5, 9 and 12 from start 1 become
+                                ' 1, 2 and 3. A new number is written with a "-" in front, so no
+                                ' later old ID matches it and no value is rewritten twice; the
+                                ' marks are removed after the loop.
+                                linelops2 = System.Text.RegularExpressions.Regex.Replace(linelops2, "(?<nodrn>Nod(\d*)=(\d*),)" & sssp & "(?<nodkn>(,))", "${nodrn}-" & kolvosecpl & "${nodkn}")
                                 ' Each pattern ends in a comma or CRLF, so replacing ID 1 does not
                                 ' touch 12 or 10.
-                                linelops2 = System.Text.RegularExpressions.Regex.Replace(linelops2, "(?<nodrs>Nod=)" & sssp & vbCrLf, "${nodrs}" & kolvosecpl & vbCrLf)
+                                linelops2 = System.Text.RegularExpressions.Regex.Replace(linelops2, "(?<nodrs>Nod=)" & sssp & vbCrLf, "${nodrs}-" & kolvosecpl & vbCrLf)
 
-                                linelops2 = System.Text.RegularExpressions.Regex.Replace(linelops2, "(?<trafsn1>TraffPoints=)" & sssp & "(?<trafsk1>(,))", "${trafsn1}" & kolvosecpl & "${trafsk1}")
-                                linelops2 = System.Text.RegularExpressions.Regex.Replace(linelops2, "(?<trafsn2>TraffPoints=(\d*),)" & sssp & "(?<trafsk2>(,))", "${trafsn2}" & kolvosecpl & "${trafsk2}")
-                                linelops2 = System.Text.RegularExpressions.Regex.Replace(linelops2, "(?<trafsn3>TraffPoints=(\d*),(\d*),)" & sssp & vbCrLf, "${trafsn3}" & kolvosecpl & vbCrLf)
+                                linelops2 = System.Text.RegularExpressions.Regex.Replace(linelops2, "(?<trafsn1>TraffPoints=)" & sssp & "(?<trafsk1>(,))", "${trafsn1}-" & kolvosecpl & "${trafsk1}")
+                                linelops2 = System.Text.RegularExpressions.Regex.Replace(linelops2, "(?<trafsn2>TraffPoints=(-?\d*),)" & sssp & "(?<trafsk2>(,))", "${trafsn2}-" & kolvosecpl & "${trafsk2}")
+                                linelops2 = System.Text.RegularExpressions.Regex.Replace(linelops2, "(?<trafsn3>TraffPoints=(-?\d*),(-?\d*),)" & sssp & vbCrLf, "${trafsn3}-" & kolvosecpl & vbCrLf)
 
                             End If
                             ' This increments even when an ID already equals its new number, so
                             ' the new number stays tied to the list position.
                             kolvosecpl = kolvosecpl + 1
                         Next
+                        linelops2 = System.Text.RegularExpressions.Regex.Replace(linelops2, "(?<=(Nod\d*=\d*,|Nod=|TraffPoints=[-\d,]*))-", "")
                         Me.ProgressBar1.Value = 5
                         System.Windows.Forms.Application.DoEvents()
                         Me.Label18.Refresh()
@@ -468,10 +474,9 @@ Partial Public Class Form1
                         ' Chunks are appended to the output, which is why an existing output file
                         ' is deleted before the first chunk.
                         My.Computer.FileSystem.WriteAllText(Me.TextBox30.Text, linelops2, True, System.Text.Encoding.Default)
-                        ' After the loop the counter is start + count, so subtracting the start
-                        ' gives the number of IDs. Start 1 with 500 IDs reports 500, and the last
-                        ' number is 500.
-                        infomodem2 = "Обработано " & kolvosecpl - Me.TextBox29.Text & " группы узлов" & vbCrLf & "Последний номер " & kolvosecpl - 1 & vbCrLf & vbCrLf & vbCrLf
+                        ' After the loop the counter is start + count, so the last number is the
+                        ' counter - 1. Start 1 with 500 IDs reports 500, and the last number is 500.
+                        infomodem2 = "Обработано " & rzmek.Count & " группы узлов" & vbCrLf & "Последний номер " & kolvosecpl - 1 & vbCrLf & vbCrLf & vbCrLf
                         Me.ProgressBar1.Value = 6
                         ' The next target offset is one chunk size past the end of this chunk.
                         potun = appk + kolvosech + 2
@@ -566,12 +571,13 @@ Partial Public Class Form1
                     End If
 
                     sechstr = filespath.IndexOf(vbCrLf, sechcor)
+                    If sechstr < 0 Then sechstr = roznosta - 2
 
                     If sechstr > 0 Then
                         linetokroad = filespath.Substring(roadxk, sechstr - roadxk + 2)
-                        sechnx = Me.TextBox32.Text
-                        sechR20r = Me.TextBox32.Text
-                        If Me.TextBox32.Text = "" Or Me.TextBox32.Text = 0 Then
+                        sechnx = Val(Me.TextBox32.Text)
+                        sechR20r = Val(Me.TextBox32.Text)
+                        If Me.TextBox32.Text = "" OrElse Me.TextBox32.Text = 0 Then
                             sechR20r = 1
                         End If
 
@@ -581,25 +587,25 @@ Partial Public Class Form1
                             Me.Label44.Text = "Обработано ID дорог " & sechR20r & " в секции " & pp2 & " из " & sechxk
                             NomerModema = sechxk
                             If sss5k <> sechR20r Then
-                                ' Roads use the same ascending mapping as nodes. Ending the
-                                ' pattern on CRLF keeps RoadID=1 from matching RoadID=12.
-                                linetokroad = System.Text.RegularExpressions.Regex.Replace(linetokroad, "RoadID=" & sss5k & vbCrLf, "RoadID=" & sechR20r & vbCrLf)
+                                ' Roads use the same ascending mapping and "-" marks as nodes.
+                                ' Ending the pattern on CRLF keeps RoadID=1 from matching RoadID=12.
+                                linetokroad = System.Text.RegularExpressions.Regex.Replace(linetokroad, "RoadID=" & sss5k & vbCrLf, "RoadID=-" & sechR20r & vbCrLf)
 
-                                linetokroad = System.Text.RegularExpressions.Regex.Replace(linetokroad, "(?<traf1>TraffRoads=)" & sss5k & "(?<traf2>,(\d*))", "${traf1}" & sechR20r & "${traf2}")
-                                linetokroad = System.Text.RegularExpressions.Regex.Replace(linetokroad, "(?<traf1>TraffRoads=(\d*),)" & sss5k & vbCrLf, "${traf1}" & sechR20r & vbCrLf)
+                                linetokroad = System.Text.RegularExpressions.Regex.Replace(linetokroad, "(?<traf1>TraffRoads=)" & sss5k & "(?<traf2>,(\d*))", "${traf1}-" & sechR20r & "${traf2}")
+                                linetokroad = System.Text.RegularExpressions.Regex.Replace(linetokroad, "(?<traf1>TraffRoads=(-?\d*),)" & sss5k & vbCrLf, "${traf1}-" & sechR20r & vbCrLf)
 
                             End If
                             sechR20r = sechR20r + 1
                         Next
+                        linetokroad = System.Text.RegularExpressions.Regex.Replace(linetokroad, "(?<=(RoadID=|TraffRoads=[-\d,]*))-", "")
                         Me.ProgressBar1.Value = 10
                         System.Windows.Forms.Application.DoEvents()
                         Me.Label18.Refresh()
                         Me.Label18.Text = "Сохраняем файл..."
                         My.Computer.FileSystem.WriteAllText(Me.TextBox30.Text, linetokroad, True, System.Text.Encoding.Default)
                         Me.ProgressBar1.Value = 11
-                        ' As with nodes, the counter minus the start gives the number of road IDs
-                        ' processed.
-                        infooob2 = "Обработано " & sechR20r - Me.TextBox32.Text & " группы дорог" & vbCrLf & "Последний номер " & sechR20r - 1 & vbCrLf & vbCrLf & vbCrLf
+                        ' As with nodes, the list gives the number of road IDs processed.
+                        infooob2 = "Обработано " & rmmz.Count & " группы дорог" & vbCrLf & "Последний номер " & sechR20r - 1 & vbCrLf & vbCrLf & vbCrLf
                         sechcor = sechstr + road100mp2 + 2
                         roadxk = sechstr + 2
                     End If
@@ -625,8 +631,8 @@ Partial Public Class Form1
         MsgBox("        Завершено " & vbCrLf & infomodem & infomodem2 & infooob & infooob2 & "Время обработки " & rengtime(DateTime1, DateTime2))
         If Me.CheckBox17.Checked = True Or Me.CheckBox14.Checked = True Then
             ' NomerModema holds the chunk count of the last renumbering pass. The log name is the
-            ' output path with ".mp" replaced.
-            My.Computer.FileSystem.WriteAllText(Replace(Me.TextBox30.Text, ".mp", "_Logs.txt"), infomodem & infomodem2 & infooob & infooob2 & vbCrLf & "Обработано секций: " & NomerModema & vbCrLf & "Время обработки " & rengtime(DateTime1, DateTime2), False, System.Text.Encoding.Default)
+            ' output path without its extension, so the log never overwrites the output.
+            My.Computer.FileSystem.WriteAllText(System.IO.Path.ChangeExtension(Me.TextBox30.Text, Nothing) & "_Logs.txt", infomodem & infomodem2 & infooob & infooob2 & vbCrLf & "Обработано секций: " & NomerModema & vbCrLf & "Время обработки " & rengtime(DateTime1, DateTime2), False, System.Text.Encoding.Default)
         End If
         Me.ProgressBar1.Value = 0
         Me.Label18.Text = " "

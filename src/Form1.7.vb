@@ -516,9 +516,9 @@ Partial Public Class Form1
         OpenFileDialog1.ShowDialog()
         TextBox33.Text = OpenFileDialog1.FileName
 
-        ' Replace is case-sensitive and changes every ".mp" in the path, folder names included.
-        TextBox37.Text = Replace(OpenFileDialog1.FileName, ".mp", "_IndexADR.csv")
-        TextBox40.Text = Replace(OpenFileDialog1.FileName, ".mp", "_IndexADR.mp")
+        ' Both outputs are named after the map without its extension, so neither is the map itself.
+        TextBox37.Text = System.IO.Path.ChangeExtension(OpenFileDialog1.FileName, Nothing) & "_IndexADR.csv"
+        TextBox40.Text = System.IO.Path.ChangeExtension(OpenFileDialog1.FileName, Nothing) & "_IndexADR.mp"
 
     End Sub
     Private Sub Button50_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button50.Click

@@ -118,11 +118,10 @@ Partial Public Class Form1
                     hashStrSb = b(l).ToString
                     'ЕСЛИ LABEL СОДЕРЖИТ НОМЕР БЛОКА
                     tmpha3 = hash2.Label
-                    ' Any label containing "id" is taken as a reference to another record. CInt
-                    ' then needs the label to be exactly "id" followed by digits. The borrowed
-                    ' label is used as is, one level only, and it is empty if that record is not
-                    ' in the base.
-                    If Regex.Match(tmpha3, "id(\d*)").ToString <> "" Then
+                    ' A label that is exactly "id" followed by digits is a reference to another
+                    ' record. The borrowed label is used as is, one level only, and it is empty if
+                    ' that record is not in the base.
+                    If Regex.Match(tmpha3, "^id(\d+)$").ToString <> "" Then
                         Dim tmpha4 As Integer
                         tmpha4 = CInt(Replace(tmpha3, "id", ""))
                         If hashstreet1.ContainsKey(tmpha4) Then
@@ -147,7 +146,7 @@ Partial Public Class Form1
                     Dim tmpha2 As String
                     tmpha2 = hash2.Adres
                     'ЕСЛИ АДРЕС СОДЕРЖИИТ НОМЕР БЛОКА
-                    If Regex.Match(tmpha2, "id(\d*)").ToString <> "" Then
+                    If Regex.Match(tmpha2, "^id(\d+)$").ToString <> "" Then
                         Dim tmpha4 As Integer
                         tmpha4 = CInt(Replace(tmpha2, "id", ""))
                         If hashstreet1.ContainsKey(tmpha4) Then
@@ -165,7 +164,7 @@ Partial Public Class Form1
                             ' Each distinct old^new pair is recorded once, one per line, for the
                             ' synchronisation pass. Street names must not contain ^, which
                             ' separates them there.
-                            If (hashStrSb2.IndexOf(tmpha6 & "^" & tmpha2 & vbNewLine) = -1) Then
+                            If ((vbNewLine & hashStrSb2).IndexOf(vbNewLine & tmpha6 & "^" & tmpha2 & vbNewLine) = -1) Then
                                 hashStrSb2 = hashStrSb2 & tmpha6 & "^" & tmpha2 & vbNewLine
                             End If
 
@@ -540,8 +539,8 @@ Partial Public Class Form1
         OpenFileDialog1.Filter = "MP files (*.mp)|*.mp|TXT files (*.txt)|*.txt|All files (*.*)|*.*"
         OpenFileDialog1.ShowDialog()
         TextBox43.Text = OpenFileDialog1.FileName
-        ' The log path defaults to the map path with _CityLog.txt in place of .mp.
-        TextBox42.Text = Replace(OpenFileDialog1.FileName, ".mp", "_CityLog.txt")
+        ' The log path defaults to the map path with _CityLog.txt in place of its extension.
+        TextBox42.Text = System.IO.Path.ChangeExtension(OpenFileDialog1.FileName, Nothing) & "_CityLog.txt"
     End Sub
 
     Private Sub Button61_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button61.Click
@@ -582,7 +581,7 @@ Partial Public Class Form1
         OpenFileDialog1.Filter = "MP files (*.mp)|*.mp|TXT files (*.txt)|*.txt|All files (*.*)|*.*"
         OpenFileDialog1.ShowDialog()
         TextBox47.Text = OpenFileDialog1.FileName
-        TextBox46.Text = Replace(OpenFileDialog1.FileName, ".mp", "_DELNOD.txt")
+        TextBox46.Text = System.IO.Path.ChangeExtension(OpenFileDialog1.FileName, Nothing) & "_DELNOD.txt"
     End Sub
 
 End Class

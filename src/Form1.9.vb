@@ -108,7 +108,7 @@ Partial Public Class Form1
                 Dim spspss As String = ""
                 Dim spspssi As Integer = 0
                 For spspssi = 0 To spsps.Length - 1
-                    If spsps(spspssi).IndexOf("Nod") <> -1 Then
+                    If Regex.IsMatch(spsps(spspssi), "^Nod\d*=") Then
                         Dim spspsss() As String
                         ' A node line is split into point index [0], node ID [1] and a third field
                         ' [2]. Only the node ID is searched for in the map.

@@ -33,22 +33,22 @@ Public Class AddressTests
             form.TextBox40.Text = Out("pour_IndexADR.mp")
             form.CheckBox18.Checked = True
             Click(form, form.TabPage10, form.Button51)
-            File.WriteAllText(Out("pour.csv"), File.ReadAllText(Out("pour.csv")).Replace("Lenina;Lenina st", "Mira;Mira st"))
+            File.WriteAllText(Out("pour.csv"), File.ReadAllText(Out("pour.csv")).Replace("Lenina;Lenina st", "Madrid;Madrid st"))
 
             form.TextBox38.Text = Out("pour_IndexADR.mp")
             form.TextBox39.Text = Out("pour.csv")
             form.TextBox41.Text = Out("pour_ADRinOK.mp")
             Assert.Contains("Обработано блоков 2", Click(form, form.TabPage11, form.Button52))
             Dim poured = Read(Out("pour_ADRinOK.mp"))
-            Assert.Contains("|;ID-block=1|[POLYLINE]|Type=0x6|Label=Mira|StreetDesc=Mira st|", poured)
+            Assert.Contains("|;ID-block=1|[POLYLINE]|Type=0x6|Label=Madrid|StreetDesc=Madrid st|", poured)
             Assert.Contains("|Label=Shop|StreetDesc=Lenina st|", poured)
 
             form.CheckBox28.Checked = True
             form.CheckBox29.Checked = True
             Click(form, form.TabPage11, form.Button52)
             poured = Read(Out("pour_ADRinOK.mp"))
-            Assert.Contains("|[POLYLINE]|Type=0x6|Label=Mira|StreetDesc=Mira st|", poured)
-            Assert.Contains("|Label=Shop|StreetDesc=Mira st|", poured)
+            Assert.Contains("|[POLYLINE]|Type=0x6|Label=Madrid|StreetDesc=Madrid st|", poured)
+            Assert.Contains("|Label=Shop|StreetDesc=Madrid st|", poured)
             Assert.DoesNotContain(";ID-block=", poured)
 
             form.TextBox38.Text = Out("pour.mp")

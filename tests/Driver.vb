@@ -1,7 +1,7 @@
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
 ' Drives Form1 as a user does: shows it, selects the tab, clicks the button and closes the message
-' box the job ends in, handing back its text. Maps and configs are written with CRLF lines.
+' box the job ends in, handing back its text, or the file dialog the button opens. Maps and configs are written with CRLF lines.
 Friend Module Driver
     Friend ReadOnly Dir As String = Fresh(Path.Combine(Path.GetTempPath(), "mpUtilitiesTests"))
 
@@ -25,9 +25,9 @@ Friend Module Driver
         Dim timer As New Timer With {.Interval = 50}
         AddHandler timer.Tick, Sub()
                                    For Each f As Form In Application.OpenForms
-                                       Dim field = f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
-                                       If field IsNot Nothing Then
-                                           text = CStr(field.GetValue(f))
+                                       If f IsNot form Then
+                                           Dim field = f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+                                           If field IsNot Nothing Then text = CStr(field.GetValue(f))
                                            f.Close()
                                            Exit For
                                        End If
@@ -35,8 +35,11 @@ Friend Module Driver
                                End Sub
         form.TabControl1.SelectedTab = tab
         timer.Start()
-        button.PerformClick()
-        timer.Dispose()
+        Try
+            button.PerformClick()
+        Finally
+            timer.Dispose()
+        End Try
         Return text
     End Function
 

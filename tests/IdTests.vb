@@ -30,6 +30,35 @@ Public Class IdTests
     End Sub
 
     <Fact>
+    Public Sub IdNumbersFromAStartOldIdsStillUseOrFromOneAndKeepsTheMapsEnd()
+        Using form = NewForm()
+            form.TextBox31.Text = IdMap("start.mp")
+            form.CheckBox14.Checked = True
+            form.CheckBox16.Checked = True
+            form.CheckBox17.Checked = True
+            form.TextBox29.Text = "9"
+            form.TextBox32.Text = "7"
+            form.TextBox30.Text = Dir & "\start_ID.mp"
+            Click(form, form.TabPage8, form.Button42)
+            Dim renumbered = Read(Out("start_ID.mp"))
+            Assert.Contains("|RoadID=8|Data0=(1.0,1.0),(1.1,1.1),(1.2,1.2)|Nod0=0,11,0|Nod1=2,9,0|", renumbered)
+            Assert.Contains("|RoadID=7|Data0=(1.2,1.2),(1.3,1.3)|Nod0=0,9,0|Nod1=1,10,0|", renumbered)
+            Assert.Contains("|Nod=9|TraffPoints=11,9,10|TraffRoads=8,7|", renumbered)
+
+            ' Empty start boxes number from 1. The map ends in [END] with no line break, and the
+            ' output is a .txt file.
+            File.WriteAllText(Out("end.mp"), File.ReadAllText(IdMap("end.mp")).TrimEnd())
+            form.TextBox31.Text = Out("end.mp")
+            form.TextBox29.Text = ""
+            form.TextBox32.Text = ""
+            form.TextBox30.Text = Dir & "\end_ID.txt"
+            Assert.Contains("Обработано 3 группы узлов", Click(form, form.TabPage8, form.Button42))
+            Assert.EndsWith("|Nod=1|TraffPoints=3,1,2|TraffRoads=2,1|[END]", Read(Out("end_ID.txt")))
+            Assert.Contains("Последний номер 2", Read(Out("end_ID_Logs.txt")))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub DoubleIdsLogsEachRepeatedRoadId()
         Using form = NewForm()
             form.TextBox34.Text = Map("dblid.mp", "[POLYLINE]|Type=0x6|RoadID=7", "[POLYLINE]|Type=0x6|RoadID=3", "[POLYLINE]|Type=0x6|RoadID=7")

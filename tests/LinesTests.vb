@@ -69,7 +69,7 @@ Public Class LinesTests
     Public Sub NodesDeletesIsolatedRouteNodesOnly()
         Using form = NewForm()
             form.TextBox47.Text = Map("nodes.mp",
-                "[POLYLINE]|Type=0x6|Data0=(1.0,1.0),(1.1,1.1),(1.2,1.2),(1.3,1.3)|Nod0=0,1,0|Nod1=1,2,0|Nod2=2,3,0|Nod3=3,4,0",
+                "[POLYLINE]|Type=0x6|Label=Nodding Lane|Data0=(1.0,1.0),(1.1,1.1),(1.2,1.2),(1.3,1.3)|Nod0=0,1,0|Nod1=1,2,0|Nod2=2,3,0|Nod3=3,4,0",
                 "[POLYLINE]|Type=0x6|Data0=(1.2,1.2),(1.4,1.4)|Nod0=0,3,0|Nod1=1,5,0")
             form.TextBox46.Text = Out("nodes.txt")
             form.CheckBox25.Checked = True
@@ -78,7 +78,7 @@ Public Class LinesTests
             Assert.Contains("Обработано узлов 6", message)
             Assert.Contains("Удалено узлов 1", message)
             Assert.EndsWith("Найдено 1 пустых узлов|Nod1=1,2,0|", Read(Out("nodes.txt")))
-            Assert.Contains("|Nod0=0,1,0|Nod2=2,3,0|Nod3=3,4,0|[END]|", Read(Out("nodes_DELNOD.mp")))
+            Assert.Contains("|Label=Nodding Lane|Data0=(1.0,1.0),(1.1,1.1),(1.2,1.2),(1.3,1.3)|Nod0=0,1,0|Nod2=2,3,0|Nod3=3,4,0|[END]|", Read(Out("nodes_DELNOD.mp")))
         End Using
     End Sub
 

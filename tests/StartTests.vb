@@ -31,6 +31,24 @@ Public Class StartTests
     End Sub
 
     <Fact>
+    Public Sub OpeningATxtMapNamesEachOutputAfterItAndNotAsIt()
+        Using form = NewForm()
+            form.OpenFileDialog1.FileName = Out("map.txt")
+            Click(form, form.TabPage3, form.Button13)
+            Assert.Equal(Out("map_ConvTYP.mp"), form.TextBox7.Text)
+            Click(form, form.TabPage7, form.Button39)
+            Assert.Equal(Out("map_LogLINE.txt"), form.TextBox26.Text)
+            Click(form, form.TabPage10, form.Button46)
+            Assert.Equal(Out("map_IndexADR.csv"), form.TextBox37.Text)
+            Assert.Equal(Out("map_IndexADR.mp"), form.TextBox40.Text)
+            Click(form, form.TabPage12, form.Button62)
+            Assert.Equal(Out("map_CityLog.txt"), form.TextBox42.Text)
+            Click(form, form.TabPage13, form.Button67)
+            Assert.Equal(Out("map_DELNOD.txt"), form.TextBox46.Text)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub EveryJobAsksForItsEmptyPathsAndWritesNothing()
         Dim before = Directory.GetFiles(Dir).Length
         Using form = NewForm()

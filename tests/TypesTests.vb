@@ -7,12 +7,14 @@ Public Class TypesTests
             form.TextBox8.Text = Map("types.mp",
                 "[POLYLINE]|Type=0x47|Data0=(1.0,1.0),(1.1,1.1)",
                 "[POLYGON]|Type=0x70|Data0=(1.0,1.0),(1.1,1.1),(1.2,1.0)",
-                "[POI]|Type=0xf001|Label=Stop|Data0=(1.0,1.0)")
+                "[POI]|Type=0xf001|Label=Stop|Data0=(1.0,1.0)",
+                "[POLYLINE]|Type=0x01|Data0=(5.0,5.0),(5.1,5.1)")
             form.TextBox7.Text = Out("types_ConvTYP.mp")
             Assert.Contains("Заменено линий - 6", Click(form, form.TabPage3, form.Button11))
             Dim changed = Read(Out("types_ConvTYP.mp"))
             Assert.Contains("|[POLYLINE]|Type=0x6|Data0=(1.0,1.0),(1.1,1.1)|[END]|", changed)
             Assert.Contains("|[POI]|Type=0x2f08|Label=Stop|", changed)
+            Assert.Contains("|[POLYLINE]|Type=0x01|Data0=(5.0,5.0),(5.1,5.1)|[END]|", changed)
             Assert.DoesNotContain("[POLYGON]", changed)
         End Using
     End Sub
@@ -20,20 +22,24 @@ Public Class TypesTests
     <Fact>
     Public Sub TypesSwapsLinesAndPolygonsAndRemovesRouteNodes()
         Using form = NewForm()
-            ' The config ends in its [DELROUTE] rule, with no line break after it.
-            File.WriteAllText(Out("swap.cfg"), "[CHNLIN2POL]|0x4=0x5|[CHNPOL2LIN]|0x2=0x20|[DELROUTE]|0x14 ;Железная дорога".Replace("|", vbCrLf))
+            ' The config ends in its last [DELROUTE] rule, with no line break after it.
+            File.WriteAllText(Out("swap.cfg"), "[CHNLIN2POL]|0x4=0x5|[CHNPOL2LIN]|0x2=0x20|[DELROUTE]|0x1|0x6 ;Улица".Replace("|", vbCrLf))
             form.TextBox23.Text = Out("swap.cfg")
             form.TextBox8.Text = Map("swap.mp",
                 "[POLYLINE]|Type=0x4|Data0=(1.0,1.0),(1.1,1.1),(1.2,1.0)",
                 "[POLYGON]|Type=0x2|Data0=(2.0,2.0),(2.1,2.1),(2.2,2.0)",
-                "[POLYLINE]|Type=0x14|RouteParam=0,0,0|Data0=(3.0,3.0),(3.1,3.1)|Nod0=0,1,0|Nod1=1,2,0")
+                "[POLYLINE]|Type=0x1|RouteParam=0,0,0|Data0=(3.0,3.0),(3.1,3.1)|Nod0=0,1,0|Nod1=1,2,0",
+                "[POLYLINE]|Type=0x6|Label=Nodding Lane|RouteParam=1,1,0|Data0=(4.0,4.0),(4.1,4.1)|Nod0=0,2,0",
+                "[POLYLINE]|Type=0x14|RouteParam=0,0,0|Data0=(5.0,5.0),(5.1,5.1)|Nod0=0,1,0")
             form.TextBox7.Text = Out("swap_ConvTYP.mp")
             Dim message = Click(form, form.TabPage3, form.Button11)
-            Assert.Contains("Убраны ноды в типах линий - 1", message)
+            Assert.Contains("Убраны ноды в типах линий - 2", message)
             Dim changed = Read(Out("swap_ConvTYP.mp"))
             Assert.Contains("|[POLYGON]|Type=0x5|Data0=(1.0,1.0),(1.1,1.1),(1.2,1.0)|[END]|", changed)
             Assert.Contains("|[POLYLINE]|Type=0x20|Data0=(2.0,2.0),(2.1,2.1),(2.2,2.0),(2.0,2.0)|[END]|", changed)
-            Assert.Contains("|[POLYLINE]|Type=0x14|Data0=(3.0,3.0),(3.1,3.1)|[END]|", changed)
+            Assert.Contains("|[POLYLINE]|Type=0x1|Data0=(3.0,3.0),(3.1,3.1)|[END]|", changed)
+            Assert.Contains("|[POLYLINE]|Type=0x6|Label=Nodding Lane|Data0=(4.0,4.0),(4.1,4.1)|[END]|", changed)
+            Assert.Contains("|[POLYLINE]|Type=0x14|RouteParam=0,0,0|Data0=(5.0,5.0),(5.1,5.1)|Nod0=0,1,0|[END]|", changed)
         End Using
     End Sub
 
