@@ -195,22 +195,22 @@ Partial Public Class Form1
                         delidtyp = Trim(numb(0))
                         If Tag = "[DELPOLYLINE]" And delidtyp <> "" Then
 
-                            ' DeleteTags receives the header-plus-Type prefix and "[END]" as the
+                            ' DeleteTags receives the header and whole Type line and "[END]" as the
                             ' block end markers.
-                            MainFile = DeleteTags(MainFile, "[POLYLINE]" & vbCrLf & "Type=" & Trim(delidtyp), "[END]")
+                            MainFile = DeleteTags(MainFile, "[POLYLINE]" & vbCrLf & "Type=" & Trim(delidtyp) & vbCrLf, "[END]")
                             LNID241 = LNID241 + 1
                         End If
 
                         If Tag = "[DELPOLYGON]" And delidtyp <> "" Then
 
-                            MainFile = DeleteTags(MainFile, "[POLYGON]" & vbCrLf & "Type=" & Trim(delidtyp), "[END]")
+                            MainFile = DeleteTags(MainFile, "[POLYGON]" & vbCrLf & "Type=" & Trim(delidtyp) & vbCrLf, "[END]")
                             LNID241polig = LNID241polig + 1
                         End If
 
 
                         If Tag = "[DELPOI]" And delidtyp <> "" Then
 
-                            MainFile = DeleteTags(MainFile, "[POI]" & vbCrLf & "Type=" & Trim(delidtyp), "[END]")
+                            MainFile = DeleteTags(MainFile, "[POI]" & vbCrLf & "Type=" & Trim(delidtyp) & vbCrLf, "[END]")
                             LNID41 = LNID41 + 1
                         End If
 

@@ -23,7 +23,7 @@ Public Class TypesTests
     Public Sub TypesSwapsLinesAndPolygonsAndRemovesRouteNodes()
         Using form = NewForm()
             ' The config ends in its last [DELROUTE] rule, with no line break after it.
-            File.WriteAllText(Out("swap.cfg"), "[CHNLIN2POL]|0x4=0x5|[CHNPOL2LIN]|0x2=0x20|[DELROUTE]|0x1|0x6 ;Улица".Replace("|", vbCrLf))
+            File.WriteAllText(Out("swap.cfg"), "[CHNLIN2POL]|0x4=0x5|[CHNPOL2LIN]|0x2=0x20|[DELPOLYLINE]|0x2|[DELROUTE]|0x1|0x6 ;Улица".Replace("|", vbCrLf))
             form.TextBox23.Text = Out("swap.cfg")
             form.TextBox8.Text = Map("swap.mp",
                 "[POLYLINE]|Type=0x4|Data0=(1.0,1.0),(1.1,1.1),(1.2,1.0)",
