@@ -21,31 +21,27 @@ Partial Public Class Form1
         pr += 1
         ProgressBar1.Value = pr
 
-        Dim PrBDt, PrEDt As DateTime
+        Dim startTime, endTime As DateTime
 
-        PrBDt = DateTime.Now
+        startTime = DateTime.Now
         Me.Cursor = Cursors.WaitCursor
         Label18.Text = "Считываем файл..."
         Label18.Refresh()
 
-        Dim PrrMp As String
-        PrrMp = ""
-        PrrMp = My.Computer.FileSystem.ReadAllText(TextBox47.Text, System.Text.Encoding.Default)
+        Dim mapText As String
+        mapText = My.Computer.FileSystem.ReadAllText(TextBox47.Text, System.Text.Encoding.Default)
 
         pr += 1
         ProgressBar1.Value = pr
 
-        Dim PmpTTrit As Integer = 0
+        Dim removedCount As Integer = 0
         Dim nodeCount As Integer = 0
 
-        Dim sb As New System.Text.StringBuilder
-        Dim sbsb As New System.Text.StringBuilder
+        Dim removedLog As New System.Text.StringBuilder
 
-        Dim PrTitle As String = ""
-        Dim Pbght As Integer = 0
-        Dim Pgth As Integer = 0
-        Dim PmpTTriter As Integer = 0
-        Dim PmpTTriteerr As Integer = 0
+        Dim header As String = ""
+        Dim firstPolyline As Integer = 0
+        Dim headerEnd As Integer = 0
 
         Application.DoEvents()
         Label18.Refresh()
@@ -53,18 +49,18 @@ Partial Public Class Form1
         ' The header runs up to the last blank line before the first [POLYLINE], so any sections
         ' before it are copied unchanged. The map must contain [POLYLINE] preceded by a blank
         ' line.
-        Pbght = PrrMp.IndexOf("[POLYLINE]", 0)
-        Pgth = PrrMp.LastIndexOf("" + vbCrLf + vbCrLf + "", Pbght)
-        PrTitle = PrrMp.Substring(0, Pgth)
+        firstPolyline = mapText.IndexOf("[POLYLINE]", 0)
+        headerEnd = mapText.LastIndexOf(vbCrLf + vbCrLf, firstPolyline)
+        header = mapText.Substring(0, headerEnd)
 
         Application.DoEvents()
         Label18.Refresh()
         Label18.Text = "Создаем массив блоков..."
-        Dim qwerty() As String
+        Dim blocks() As String
         ' Splitting on [END] leaves the text after the final [END] as one extra element. For
         ' example, "A[END]B[END]" plus a newline gives 3 elements but only 2 blocks. That is why
         ' the loop stops at Length - 2 and the count shows Length - 1.
-        qwerty = Split(PrrMp.Substring(Pgth, PrrMp.Length - Pgth), "[END]")
+        blocks = Split(mapText.Substring(headerEnd, mapText.Length - headerEnd), "[END]")
 
         pr += 1
         ProgressBar1.Value = pr
@@ -76,101 +72,100 @@ Partial Public Class Form1
         If CheckBox25.Checked = True Then
             ' Overwrites the output file with the header. Each block is then appended to it in
             ' order.
-            My.Computer.FileSystem.WriteAllText(TextBox45.Text, PrTitle + vbCrLf, False, System.Text.Encoding.Default)
+            My.Computer.FileSystem.WriteAllText(TextBox45.Text, header + vbCrLf, False, System.Text.Encoding.Default)
         End If
         ' Each block advances the bar by one step, and the 10 extra steps cover the final updates.
-        ProgressBar1.Maximum = pr + qwerty.Length + 10
+        ProgressBar1.Maximum = pr + blocks.Length + 10
         Application.DoEvents()
         Label75.Refresh()
-        Label75.Text = "Найдено блоков " + CStr(qwerty.Length - 1)
+        Label75.Text = "Найдено блоков " + CStr(blocks.Length - 1)
 
-        Dim Pmpt As Integer = 0
+        Dim blockIndex As Integer = 0
 
-        For Pmpt = 0 To qwerty.Length - 2
+        For blockIndex = 0 To blocks.Length - 2
             pr += 1
             ProgressBar1.Value = pr
 
-            Dim spsp As String = ""
-            Dim spspsp As String = ""
+            Dim block As String = ""
             ' Removes the blank line left between the previous [END] and this block.
-            spsp = qwerty(Pmpt).Replace("" + vbCrLf + vbCrLf + "", "")
+            block = blocks(blockIndex).Replace(vbCrLf + vbCrLf, "")
             ' Only polyline blocks with a line starting with "Nod" are rebuilt. Every other block
             ' is written back unchanged.
-            If spsp.IndexOf("[POLYLINE]") <> -1 And spsp.IndexOf("" + vbCrLf + "Nod") <> -1 Then
+            If block.IndexOf("[POLYLINE]") <> -1 And block.IndexOf(vbCrLf + "Nod") <> -1 Then
 
-                Dim rrrr2 As String()
+                Dim points As String()
                 ' Splitting the first Data line on ")" gives one more element than there are
                 ' points. For example, "(x,y),(x,y)" gives 3 elements for 2 points, so Length - 2
                 ' is the index of the last point.
-                rrrr2 = Split(System.Text.RegularExpressions.Regex.Match(spsp, "Data\d*=.*[^\r\n]").ToString(), ")")
-                Dim spsps() As String
-                spsps = Split(spsp, "" + vbCrLf + "")
-                Dim spspss As String = ""
-                Dim spspssi As Integer = 0
-                For spspssi = 0 To spsps.Length - 1
-                    If Regex.IsMatch(spsps(spspssi), "^Nod\d*=") Then
-                        Dim spspsss() As String
+                points = Split(System.Text.RegularExpressions.Regex.Match(block, "Data\d*=.*[^\r\n]").ToString(), ")")
+                Dim lines() As String
+                lines = Split(block, vbCrLf)
+                Dim keptLines As String = ""
+                Dim lineIndex As Integer = 0
+                For lineIndex = 0 To lines.Length - 1
+                    If Regex.IsMatch(lines(lineIndex), "^Nod\d*=") Then
+                        Dim nodeParts() As String
                         ' A node line is split into point index [0], node ID [1] and a third field
                         ' [2]. Only the node ID is searched for in the map.
-                        spspsss = Split(spsps(spspssi).ToString, "=")
-                        Dim spsspsss() As String
-                        spsspsss = Split(spspsss(1).ToString, ",")
+                        nodeParts = Split(lines(lineIndex), "=")
+                        Dim nodeFields() As String
+                        nodeFields = Split(nodeParts(1), ",")
                         nodeCount += 1
                         ' Only nodes whose third field is 0 and which are not on the first or last
                         ' point can be removed. With 4 points, Length is 5, so only point indexes
                         ' 1 and 2 qualify.
-                        If spsspsss(0) <> 0 And spsspsss(2) = 0 And spsspsss(0) < rrrr2.Length - 2 Then
+                        If nodeFields(0) <> 0 And nodeFields(2) = 0 And nodeFields(0) < points.Length - 2 Then
                             ' Counts this node ID across the whole map. The current line is itself
                             ' one match, so more than one means another line uses the node and it
                             ' must be kept.
-                            Dim rrr As New Regex("Nod(\d*)=(\d*)," + Trim(spsspsss(1)) + ",\d*" + vbCrLf + "")
-                            Dim ddd As MatchCollection = rrr.Matches(PrrMp)
-                            If ddd.Count > 1 Then
-                                spspss = spspss + spsps(spspssi).ToString + vbCrLf
+                            Dim nodeRegex As New Regex("Nod(\d*)=(\d*)," + Trim(nodeFields(1)) + ",\d*" + vbCrLf)
+                            Dim nodeMatches As MatchCollection = nodeRegex.Matches(mapText)
+                            If nodeMatches.Count > 1 Then
+                                keptLines = keptLines + lines(lineIndex) + vbCrLf
                             Else
                                 ' When CheckBox26 is checked the header is ignored. Otherwise a
                                 ' node that appears in the header as "Nod=<id>" is kept.
                                 If CheckBox26.Checked = True Then
-                                    PmpTTrit += 1
-                                    sbsb.Append(spsps(spspssi).ToString + vbCrLf)
-                                ElseIf PrTitle.IndexOf("Nod=" + Trim(spsspsss(1)) + "" + vbCrLf + "") = -1 Then
-                                    PmpTTrit += 1
-                                    sbsb.Append(spsps(spspssi).ToString + vbCrLf)
+                                    removedCount += 1
+                                    removedLog.Append(lines(lineIndex) + vbCrLf)
+                                ElseIf header.IndexOf("Nod=" + Trim(nodeFields(1)) + vbCrLf) = -1 Then
+                                    removedCount += 1
+                                    removedLog.Append(lines(lineIndex) + vbCrLf)
                                 Else
-                                    spspss = spspss + spsps(spspssi).ToString + vbCrLf
+                                    keptLines = keptLines + lines(lineIndex) + vbCrLf
                                 End If
                             End If
                         Else
-                            spspss = spspss + spsps(spspssi).ToString + vbCrLf
+                            keptLines = keptLines + lines(lineIndex) + vbCrLf
                         End If
                     Else
-                        spspss = spspss + spsps(spspssi).ToString + vbCrLf
+                        keptLines = keptLines + lines(lineIndex) + vbCrLf
                     End If
                 Next
                 ' The empty element after the block's last line break adds a doubled line break.
                 ' That pair is removed and one break is added back, so [END] lands on its own
                 ' line.
-                spsp = spspss.Replace("" + vbCrLf + vbCrLf + "", "") + vbCrLf
+                block = keptLines.Replace(vbCrLf + vbCrLf, "") + vbCrLf
             End If
             If CheckBox25.Checked = True Then
                 ' Each block is appended with a new open of the file, followed by [END] and a
                 ' blank line. The text after the last [END] is not written.
-                My.Computer.FileSystem.WriteAllText(TextBox45.Text, spsp + "[END]" + vbCrLf + vbCrLf + "", True, System.Text.Encoding.Default)
+                My.Computer.FileSystem.WriteAllText(TextBox45.Text, block + "[END]" + vbCrLf + vbCrLf, True, System.Text.Encoding.Default)
             End If
             Application.DoEvents()
             Label74.Refresh()
-            Label74.Text = "Обработано блоков " + CStr(Pmpt + 1)
+            Label74.Text = "Обработано блоков " + CStr(blockIndex + 1)
 
         Next
 
 
-        Dim PmpTTritss As String
-        PmpTTritss = "Лог-файл утилиты mpUlilities вкладки Узлы" + vbCrLf + "Обработан файл " + TextBox47.Text + vbCrLf + "Дата обработки " + CStr(DateTime.Now) + "" + vbCrLf + "" + vbCrLf + "Обработано узлов " + CStr(nodeCount) + "" + vbCrLf + "" + vbCrLf + "------------------------------------------------------------------------------------------------" + vbCrLf + "Найдено " + CStr(PmpTTrit) + " пустых узлов" + vbCrLf + ""
+        Dim logHead As String
+        logHead = "Лог-файл утилиты mpUlilities вкладки Узлы" + vbCrLf + "Обработан файл " + TextBox47.Text + vbCrLf + "Дата обработки " + CStr(DateTime.Now) + vbCrLf + vbCrLf + "Обработано узлов " + CStr(nodeCount) + vbCrLf + vbCrLf + "------------------------------------------------------------------------------------------------" + vbCrLf + "Найдено " + CStr(removedCount) + " пустых узлов" + vbCrLf
         Application.DoEvents()
         Label18.Refresh()
         Label18.Text = "Сохраняем лог-файл..."
         ' The log is written and overwritten even when no map copy is produced.
-        My.Computer.FileSystem.WriteAllText(TextBox46.Text, PmpTTritss + sbsb.ToString(), False, System.Text.Encoding.Default)
+        My.Computer.FileSystem.WriteAllText(TextBox46.Text, logHead + removedLog.ToString(), False, System.Text.Encoding.Default)
         pr += 1
         ProgressBar1.Value = pr
 
@@ -178,11 +173,11 @@ Partial Public Class Form1
         Application.DoEvents()
         Label18.Text = "Работа завершена!"
         Label18.Refresh()
-        PrEDt = DateTime.Now
+        endTime = DateTime.Now
 
         pr += 1
         ProgressBar1.Value = pr
-        MsgBox("        Завершено " + vbCrLf + "Обработано узлов " + CStr(nodeCount) + vbCrLf + "Удалено узлов " + CStr(PmpTTrit) + vbCrLf + "Время обработки " & rengtime(PrBDt, PrEDt))
+        MsgBox("        Завершено " + vbCrLf + "Обработано узлов " + CStr(nodeCount) + vbCrLf + "Удалено узлов " + CStr(removedCount) + vbCrLf + "Время обработки " & rengtime(startTime, endTime))
         ProgressBar1.Value = 0
         Label18.Text = " "
         Label18.Refresh()
@@ -243,58 +238,58 @@ Partial Public Class Form1
         Dim pr As Integer = 0
         pr += 1
         ProgressBar1.Value = pr
-        Dim PrBDt, PrEDt As DateTime
-        PrBDt = DateTime.Now
+        Dim startTime, endTime As DateTime
+        startTime = DateTime.Now
         Me.Cursor = Cursors.WaitCursor
         Label18.Text = "Считываем файл..."
         Label18.Refresh()
-        Dim PrrMp As String
-        PrrMp = My.Computer.FileSystem.ReadAllText(TextBox8.Text, System.Text.Encoding.Default)
+        Dim mapText As String
+        mapText = My.Computer.FileSystem.ReadAllText(TextBox8.Text, System.Text.Encoding.Default)
         pr += 1
         ProgressBar1.Value = pr
         Application.DoEvents()
         Label18.Text = "Считываем файл типов..."
         Label18.Refresh()
-        Dim typen() As String
+        Dim typeLines() As String
         ' navityp.dat must be in the application folder, with one entry per line.
-        typen = Split(My.Computer.FileSystem.ReadAllText(Application.StartupPath + "\navityp.dat", System.Text.Encoding.Default), "" + vbCrLf + "")
+        typeLines = Split(My.Computer.FileSystem.ReadAllText(Application.StartupPath + "\navityp.dat", System.Text.Encoding.Default), vbCrLf)
         pr += 1
         ProgressBar1.Value = pr
-        Dim typenn As Integer = 0
+        Dim typeCount As Integer = 0
         Dim sb As New System.Text.StringBuilder
-        Dim tt As String = ""
+        Dim section As String = ""
         Application.DoEvents()
         Label18.Text = "Ищем типы блоков..."
         Label18.Refresh()
-        Dim Prt As Integer = 0
-        For Prt = 0 To typen.Length - 1
+        Dim lineIndex As Integer = 0
+        For lineIndex = 0 To typeLines.Length - 1
 
             ' Lines starting with ";" are skipped.
-            If typen(Prt).IndexOf(";") <> 0 Then
+            If typeLines(lineIndex).IndexOf(";") <> 0 Then
                 ' A section line sets the section that the following type lines are searched
                 ' under, and it is echoed to the log.
-                If Trim(typen(Prt)) = "[POI]" Then
-                    tt = "[POI]"
-                    sb.Append(tt + "" + vbCrLf + "")
-                ElseIf Trim(typen(Prt)) = "[POLYLINE]" Then
-                    tt = "[POLYLINE]"
-                    sb.Append(tt + "" + vbCrLf + "")
+                If Trim(typeLines(lineIndex)) = "[POI]" Then
+                    section = "[POI]"
+                    sb.Append(section + vbCrLf)
+                ElseIf Trim(typeLines(lineIndex)) = "[POLYLINE]" Then
+                    section = "[POLYLINE]"
+                    sb.Append(section + vbCrLf)
 
-                ElseIf Trim(typen(Prt)) = "[POLYGON]" Then
-                    tt = "[POLYGON]"
-                    sb.Append(tt + "" + vbCrLf + "")
+                ElseIf Trim(typeLines(lineIndex)) = "[POLYGON]" Then
+                    section = "[POLYGON]"
+                    sb.Append(section + vbCrLf)
 
-                ElseIf Trim(typen(Prt)) <> "" Then
-                    Dim PrtPrt() As String
-                    PrtPrt = Split(Trim(typen(Prt)), ";")
-                    Dim PrtPrtta As Integer = 0
+                ElseIf Trim(typeLines(lineIndex)) <> "" Then
+                    Dim entry() As String
+                    entry = Split(Trim(typeLines(lineIndex)), ";")
+                    Dim typePos As Integer = 0
                     ' The type must be on the line directly after the section header. Before any
                     ' section line, the section text is empty, so the search matches that type
                     ' under any section.
-                    PrtPrtta = PrrMp.IndexOf(tt + "" + vbCrLf + "Type=" + Trim(PrtPrt(0)) + "" + vbCrLf + "")
-                    If PrtPrtta > 0 Then
-                        sb.Append(PrtPrt(0) + " ;" + PrtPrt(1) + "" + vbCrLf + "")
-                        typenn += 1
+                    typePos = mapText.IndexOf(section + vbCrLf + "Type=" + Trim(entry(0)) + vbCrLf)
+                    If typePos > 0 Then
+                        sb.Append(entry(0) + " ;" + entry(1) + vbCrLf)
+                        typeCount += 1
                     End If
                 End If
             End If
@@ -302,12 +297,12 @@ Partial Public Class Form1
         pr += 1
         ProgressBar1.Value = pr
 
-        Dim PrtPrttritt As String
-        PrtPrttritt = "Лог-файл утилиты mpUlilities вкладки Типы" + vbCrLf + "Обработан файл " + TextBox8.Text + vbCrLf + "Дата обработки " + CStr(DateTime.Now) + vbCrLf + "Найдено не поддерживаемых типов " + CStr(typenn) + vbCrLf + "Все POI и Линии MapEdit заменяет на наиболее подходящие." + vbCrLf + "Не меняет он только некоторые Полигоны." + vbCrLf + "Список поиска объектов по типам находится в файле navityp.dat." + vbCrLf + "Вы можете открыть его в текстовом редакторе и изменить список поиска." + vbCrLf + vbCrLf + ""
+        Dim logHead As String
+        logHead = "Лог-файл утилиты mpUlilities вкладки Типы" + vbCrLf + "Обработан файл " + TextBox8.Text + vbCrLf + "Дата обработки " + CStr(DateTime.Now) + vbCrLf + "Найдено не поддерживаемых типов " + CStr(typeCount) + vbCrLf + "Все POI и Линии MapEdit заменяет на наиболее подходящие." + vbCrLf + "Не меняет он только некоторые Полигоны." + vbCrLf + "Список поиска объектов по типам находится в файле navityp.dat." + vbCrLf + "Вы можете открыть его в текстовом редакторе и изменить список поиска." + vbCrLf + vbCrLf
         Application.DoEvents()
         Label18.Refresh()
         Label18.Text = "Сохраняем лог-файл..."
-        My.Computer.FileSystem.WriteAllText(TextBox48.Text, PrtPrttritt + sb.ToString(), False, System.Text.Encoding.Default)
+        My.Computer.FileSystem.WriteAllText(TextBox48.Text, logHead + sb.ToString(), False, System.Text.Encoding.Default)
         pr += 1
         ProgressBar1.Value = pr
 
@@ -315,10 +310,10 @@ Partial Public Class Form1
         Application.DoEvents()
         Label18.Text = "Работа завершена!"
         Label18.Refresh()
-        PrEDt = DateTime.Now
+        endTime = DateTime.Now
         pr += 1
         ProgressBar1.Value = pr
-        MsgBox("        Завершено " + vbCrLf + "Найдено типов " + CStr(typenn) + vbCrLf + "Время обработки " & rengtime(PrBDt, PrEDt))
+        MsgBox("        Завершено " + vbCrLf + "Найдено типов " + CStr(typeCount) + vbCrLf + "Время обработки " & rengtime(startTime, endTime))
         ProgressBar1.Value = 0
         Label18.Text = " "
         Label18.Refresh()
