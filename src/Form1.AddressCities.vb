@@ -1,9 +1,5 @@
-Option Explicit On
 Imports System.Text
 Imports System.Text.RegularExpressions
-Imports System.Math
-Imports System.Collections
-Imports Microsoft.VisualBasic
 
 
 Partial Public Class Form1
@@ -18,7 +14,7 @@ Partial Public Class Form1
         ProgressBar1.Value = 0
         ProgressBar1.Maximum = 100
         Dim b() As String
-        Dim l, i, m As Integer
+        Dim l, i As Integer
         Dim progr As Integer = 0
         progr = progr + 1
         ProgressBar1.Value = progr
@@ -38,9 +34,6 @@ Partial Public Class Form1
             Label18.Text = " "
             Exit Sub
         End If
-        'ИД-адресов в заголовок
-        Dim ID_ALLBLOKS As String
-        ID_ALLBLOKS = Regex.Match(fsentire, ";ID_ALLBLOKS=(.*)[^\r\n]").ToString
 
         'разбиваем на блоки
         b = Split(fsentire, "[END]")
@@ -53,25 +46,25 @@ Partial Public Class Form1
         Label18.Refresh()
         Label18.Text = "Считываем csv базу..."
         'считываем базу
-        Dim fsentire1, db(), hashstreet() As String
+        Dim fsentire1, db(), fields() As String
 
         fsentire1 = My.Computer.FileSystem.ReadAllText(TextBox39.Text, System.Text.Encoding.Default)
-        Dim h123 As String = "id;typ;city;label;address;coordinates;block" & vbNewLine
+        Dim csvHeader As String = "id;typ;city;label;address;coordinates;block" & vbNewLine
         ' The header row is removed only when it matches this text exactly, line ending included;
         ' otherwise CInt fails on "id".
-        fsentire1 = Replace(fsentire1, h123, "")
+        fsentire1 = Replace(fsentire1, csvHeader, "")
         db = Split(fsentire1, vbNewLine)
 
 
-        Dim hashstreet1 As New System.Collections.Hashtable
+        Dim records As New System.Collections.Hashtable
         ' The file ends with a newline, so Split leaves an empty last element, hence Length - 2.
         ' For example, "1;..CRLF2;..CRLF" gives three elements. The last record is read only if a
         ' newline follows it. Columns 0, 2, 3 and 4 are id, city, label and address per the
         ' header. A repeated id makes Hashtable.Add throw, and a non-numeric one makes CInt throw.
         For l = 0 To db.Length - 2
-            hashstreet = Split(db(l), ";")
-            Dim obj1 As New hash(CInt(hashstreet(0)), hashstreet(2), hashstreet(3), hashstreet(4))
-            hashstreet1.Add(obj1.ID, obj1)
+            fields = Split(db(l), ";")
+            Dim entry As New hash(CInt(fields(0)), fields(2), fields(3), fields(4))
+            records.Add(entry.ID, entry)
         Next
         progr = progr + 1
         ProgressBar1.Value = progr
@@ -92,10 +85,8 @@ Partial Public Class Form1
         Label62.Refresh()
         Label62.Text = "Найдено блоков " & b.Length - 1
 
-        Dim sb As New StringBuilder
-        Dim hashStrSb As String
-        Dim l1 As Integer = 0
-        Dim hashStrSb2 As String = ""
+        Dim blockText As String
+        Dim streetPairs As String = ""
         Dim proc As Integer = 1
         ' Every element but the last was followed by [END] in the source, so appending [END]
         ' restores it. The text after the final [END] is not copied.
@@ -105,104 +96,103 @@ Partial Public Class Form1
             ' Blocks without an index comment, or with it at the very start of the piece, are
             ' copied unchanged.
             If b(l).IndexOf(";ID-block=") > 0 Then
-                Dim IDcomment As Integer
-                Dim tmpha3 As String
+                Dim blockId As Integer
+                Dim columnText As String
                 ' The trailing [^\r\n] needs one more non-newline character, so \d* gives back one
                 ' digit and the match still ends on the last digit. For ";ID-block=123" followed
-                ' by CRLF the match is ";ID-block=123" and IDcomment is 123.
-                IDcomment = CInt(Replace(Regex.Match(b(l), ";ID-block=(\d*)[^\r\n]").ToString, ";ID-block=", ""))
-                ' Hashtable.Item returns Nothing for a missing key; hash2 is used only inside the
+                ' by CRLF the match is ";ID-block=123" and blockId is 123.
+                blockId = CInt(Replace(Regex.Match(b(l), ";ID-block=(\d*)[^\r\n]").ToString, ";ID-block=", ""))
+                ' Hashtable.Item returns Nothing for a missing key; record is used only inside the
                 ' ContainsKey branch.
-                Dim hash2 As hash = hashstreet1.Item(IDcomment)
-                If hashstreet1.ContainsKey(IDcomment) Then
-                    hashStrSb = b(l).ToString
+                Dim record As hash = records.Item(blockId)
+                If records.ContainsKey(blockId) Then
+                    blockText = b(l)
                     'ЕСЛИ LABEL СОДЕРЖИТ НОМЕР БЛОКА
-                    tmpha3 = hash2.Label
+                    columnText = record.Label
                     ' A label that is exactly "id" followed by digits is a reference to another
                     ' record. The borrowed label is used as is, one level only, and it is empty if
                     ' that record is not in the base.
-                    If Regex.Match(tmpha3, "^id(\d+)$").ToString <> "" Then
-                        Dim tmpha4 As Integer
-                        tmpha4 = CInt(Replace(tmpha3, "id", ""))
-                        If hashstreet1.ContainsKey(tmpha4) Then
-                            Dim hash3 As hash = hashstreet1.Item(tmpha4)
-                            tmpha3 = hash3.Label
+                    If Regex.Match(columnText, "^id(\d+)$").ToString <> "" Then
+                        Dim refId As Integer
+                        refId = CInt(Replace(columnText, "id", ""))
+                        If records.ContainsKey(refId) Then
+                            Dim refRecord As hash = records.Item(refId)
+                            columnText = refRecord.Label
                         Else
-                            tmpha3 = ""
+                            columnText = ""
                         End If
                     End If
                     If b(l).IndexOf(vbNewLine & "Label=") > 0 Then
                         ' (.*)[^\r\n] stops before the CR, so only the value is replaced and the
                         ' line end stays. A Label line with an empty value does not match and is
                         ' left as it is.
-                        hashStrSb = Regex.Replace(hashStrSb, vbNewLine & "Label=(.*)[^\r\n]", vbNewLine & "Label=" & tmpha3)
+                        blockText = Regex.Replace(blockText, vbNewLine & "Label=(.*)[^\r\n]", vbNewLine & "Label=" & columnText)
                     Else
-                        If tmpha3 <> "" Then
+                        If columnText <> "" Then
                             ' When there is no Label line, one is inserted after the Type line,
                             ' and only for a non-empty label.
-                            hashStrSb = Regex.Replace(hashStrSb, "(?<typ>Type=(.*)[^\r\n])", "${typ}" & vbNewLine & "Label=" & tmpha3)
+                            blockText = Regex.Replace(blockText, "(?<typ>Type=(.*)[^\r\n])", "${typ}" & vbNewLine & "Label=" & columnText)
                         End If
                     End If
-                    Dim tmpha2 As String
-                    tmpha2 = hash2.Adres
+                    Dim addressText As String
+                    addressText = record.Adres
                     'ЕСЛИ АДРЕС СОДЕРЖИИТ НОМЕР БЛОКА
-                    If Regex.Match(tmpha2, "^id(\d+)$").ToString <> "" Then
-                        Dim tmpha4 As Integer
-                        tmpha4 = CInt(Replace(tmpha2, "id", ""))
-                        If hashstreet1.ContainsKey(tmpha4) Then
-                            Dim hash3 As hash = hashstreet1.Item(tmpha4)
-                            tmpha2 = hash3.Adres
+                    If Regex.Match(addressText, "^id(\d+)$").ToString <> "" Then
+                        Dim refId As Integer
+                        refId = CInt(Replace(addressText, "id", ""))
+                        If records.ContainsKey(refId) Then
+                            Dim refRecord As hash = records.Item(refId)
+                            addressText = refRecord.Adres
                         Else
-                            tmpha2 = ""
+                            addressText = ""
                         End If
                     End If
-                    If hashStrSb.IndexOf(vbNewLine & "StreetDesc=") > 0 Then
-                        Dim tmpha6 As String
-                        tmpha6 = Replace(Regex.Match(hashStrSb, vbNewLine & "StreetDesc=(.*)[^\r\n]").ToString, vbNewLine & "StreetDesc=", "")
-                        If tmpha6 <> tmpha2 Then
-                            hashStrSb = Regex.Replace(hashStrSb, vbNewLine & "StreetDesc=(.*)[^\r\n]", vbNewLine & "StreetDesc=" & tmpha2)
+                    If blockText.IndexOf(vbNewLine & "StreetDesc=") > 0 Then
+                        Dim oldStreet As String
+                        oldStreet = Replace(Regex.Match(blockText, vbNewLine & "StreetDesc=(.*)[^\r\n]").ToString, vbNewLine & "StreetDesc=", "")
+                        If oldStreet <> addressText Then
+                            blockText = Regex.Replace(blockText, vbNewLine & "StreetDesc=(.*)[^\r\n]", vbNewLine & "StreetDesc=" & addressText)
                             ' Each distinct old^new pair is recorded once, one per line, for the
                             ' synchronisation pass. Street names must not contain ^, which
                             ' separates them there.
-                            If ((vbNewLine & hashStrSb2).IndexOf(vbNewLine & tmpha6 & "^" & tmpha2 & vbNewLine) = -1) Then
-                                hashStrSb2 = hashStrSb2 & tmpha6 & "^" & tmpha2 & vbNewLine
+                            If ((vbNewLine & streetPairs).IndexOf(vbNewLine & oldStreet & "^" & addressText & vbNewLine) = -1) Then
+                                streetPairs = streetPairs & oldStreet & "^" & addressText & vbNewLine
                             End If
 
-                            m = m + 1
                         End If
                     Else
-                        If tmpha2 <> "" Then
+                        If addressText <> "" Then
                             ' StreetDesc is inserted after DirIndicator, else after Label, else
                             ' after Type. If none of them is present, nothing is added.
-                            If hashStrSb.IndexOf(vbNewLine & "DirIndicator=") > 0 Then
-                                hashStrSb = Regex.Replace(hashStrSb, "(?<addr>DirIndicator=(.*)[^\r\n])", "${addr}" & vbNewLine & "StreetDesc=" & tmpha2)
+                            If blockText.IndexOf(vbNewLine & "DirIndicator=") > 0 Then
+                                blockText = Regex.Replace(blockText, "(?<addr>DirIndicator=(.*)[^\r\n])", "${addr}" & vbNewLine & "StreetDesc=" & addressText)
                             Else
-                                If hashStrSb.IndexOf(vbNewLine & "Label=") > 0 Then
-                                    hashStrSb = Regex.Replace(hashStrSb, "(?<addr>Label=(.*)[^\r\n])", "${addr}" & vbNewLine & "StreetDesc=" & tmpha2)
+                                If blockText.IndexOf(vbNewLine & "Label=") > 0 Then
+                                    blockText = Regex.Replace(blockText, "(?<addr>Label=(.*)[^\r\n])", "${addr}" & vbNewLine & "StreetDesc=" & addressText)
                                 Else
-                                    If hashStrSb.IndexOf(vbNewLine & "Type=") > 0 Then
-                                        hashStrSb = Regex.Replace(hashStrSb, "(?<addr>Type=(.*)[^\r\n])", "${addr}" & vbNewLine & "StreetDesc=" & tmpha2)
+                                    If blockText.IndexOf(vbNewLine & "Type=") > 0 Then
+                                        blockText = Regex.Replace(blockText, "(?<addr>Type=(.*)[^\r\n])", "${addr}" & vbNewLine & "StreetDesc=" & addressText)
                                     End If
                                 End If
                             End If
                         End If
                     End If
-                    tmpha3 = hash2.City
+                    columnText = record.City
                     ' An existing CityIdx is overwritten with the city column even when that
                     ' column is empty. A new line is added only for a non-empty value, after
                     ' StreetDesc, Label or Type.
-                    If hashStrSb.IndexOf(vbNewLine & "CityIdx=") > 0 Then
-                        hashStrSb = Regex.Replace(hashStrSb, vbNewLine & "CityIdx=(.*)[^\r\n]", vbNewLine & "CityIdx=" & tmpha3)
+                    If blockText.IndexOf(vbNewLine & "CityIdx=") > 0 Then
+                        blockText = Regex.Replace(blockText, vbNewLine & "CityIdx=(.*)[^\r\n]", vbNewLine & "CityIdx=" & columnText)
                     Else
-                        If tmpha3 <> "" Then
-                            If hashStrSb.IndexOf(vbNewLine & "StreetDesc=") > 0 Then
-                                hashStrSb = Regex.Replace(hashStrSb, "(?<sit>StreetDesc=(.*)[^\r\n])", "${sit}" & vbNewLine & "CityIdx=" & tmpha3)
+                        If columnText <> "" Then
+                            If blockText.IndexOf(vbNewLine & "StreetDesc=") > 0 Then
+                                blockText = Regex.Replace(blockText, "(?<sit>StreetDesc=(.*)[^\r\n])", "${sit}" & vbNewLine & "CityIdx=" & columnText)
                             Else
-                                If hashStrSb.IndexOf(vbNewLine & "Label=") > 0 Then
-                                    hashStrSb = Regex.Replace(hashStrSb, "(?<sit>Label=(.*)[^\r\n])", "${sit}" & vbNewLine & "CityIdx=" & tmpha3)
+                                If blockText.IndexOf(vbNewLine & "Label=") > 0 Then
+                                    blockText = Regex.Replace(blockText, "(?<sit>Label=(.*)[^\r\n])", "${sit}" & vbNewLine & "CityIdx=" & columnText)
                                 Else
-                                    If hashStrSb.IndexOf(vbNewLine & "Type=") > 0 Then
-                                        hashStrSb = Regex.Replace(hashStrSb, "(?<sit>Type=(.*)[^\r\n])", "${sit}" & vbNewLine & "CityIdx=" & tmpha3)
+                                    If blockText.IndexOf(vbNewLine & "Type=") > 0 Then
+                                        blockText = Regex.Replace(blockText, "(?<sit>Type=(.*)[^\r\n])", "${sit}" & vbNewLine & "CityIdx=" & columnText)
                                     End If
                                 End If
                             End If
@@ -213,11 +203,11 @@ Partial Public Class Form1
                     ' An output without index comments is rejected by the index check at the start
                     ' of this routine.
                     If CheckBox29.Checked = True Then
-                        hashStrSb = Regex.Replace(hashStrSb, ";ID-block=(\d*)" & vbNewLine, "")
+                        blockText = Regex.Replace(blockText, ";ID-block=(\d*)" & vbNewLine, "")
                     End If
                     ' Each block is appended directly to the output file, so the result is built
                     ' on disk.
-                    My.Computer.FileSystem.WriteAllText(TextBox41.Text, hashStrSb & "[END]", True, System.Text.Encoding.Default)
+                    My.Computer.FileSystem.WriteAllText(TextBox41.Text, blockText & "[END]", True, System.Text.Encoding.Default)
                 Else
                     My.Computer.FileSystem.WriteAllText(TextBox41.Text, b(l) & "[END]", True, System.Text.Encoding.Default)
                 End If
@@ -234,32 +224,32 @@ Partial Public Class Form1
             Label18.Refresh()
             Label18.Text = "Синхронизируем блоки..."
             Dim strsb As New StringBuilder
-            Dim stdegreade As String
+            Dim outputText As String
 
             ' The sync reads back the finished output, so it also covers blocks written unchanged.
-            stdegreade = My.Computer.FileSystem.ReadAllText(TextBox41.Text, System.Text.Encoding.Default)
-            strsb.Append(stdegreade)
-            stdegreade = ""
+            outputText = My.Computer.FileSystem.ReadAllText(TextBox41.Text, System.Text.Encoding.Default)
+            strsb.Append(outputText)
+            outputText = ""
 
-            Dim hash3() As String
-            hash3 = Split(hashStrSb2.ToString, vbNewLine)
+            Dim pairs() As String
+            pairs = Split(streetPairs, vbNewLine)
             ' Split of an empty string still gives one element, so this is always true. With no
             ' pairs the loop is empty and the file is rewritten as read. The shown count is Length
             ' - 1 because the last piece is empty.
-            If hash3.Length > 0 Then
+            If pairs.Length > 0 Then
                 Application.DoEvents()
                 Label62.Refresh()
-                Label62.Text = "Найдено различий " & hash3.Length - 1
-                For i = 0 To hash3.Length - 2
-                    Dim xx As String()
-                    xx = Split(hash3(i), "^")
+                Label62.Text = "Найдено различий " & pairs.Length - 1
+                For i = 0 To pairs.Length - 2
+                    Dim pair As String()
+                    pair = Split(pairs(i), "^")
 
-                    Dim staruNameSit As Object = xx(0)
-                    Dim novoeNameSit As Object = xx(1)
+                    Dim staruNameSit As String = pair(0)
+                    Dim novoeNameSit As String = pair(1)
                     ' Pairs are applied in recorded order to the whole file, including blocks
                     ' absent from the base. Only a full StreetDesc line matches, so the pairs A^B
                     ' then B^C turn A into C.
-                    strsb.Replace("" & vbNewLine & "StreetDesc=" & staruNameSit & vbNewLine, "" & vbNewLine & "StreetDesc=" & novoeNameSit & vbNewLine)
+                    strsb.Replace(vbNewLine & "StreetDesc=" & staruNameSit & vbNewLine, vbNewLine & "StreetDesc=" & novoeNameSit & vbNewLine)
                     Application.DoEvents()
                     Label61.Refresh()
                     Label61.Text = "Синхронизировано различий " & i + 1
@@ -391,14 +381,14 @@ Partial Public Class Form1
         Label18.Text = "Считываем файл..."
         Label18.Refresh()
         Dim readfile As String
-        Dim logtext As String
+        Dim header As String
         Dim countproblemCityIdx As Integer
         Dim countproblemno_city As Integer
-        Dim citylol, bezcity As StringBuilder
+        Dim cityIdxLog, bezcity As StringBuilder
         readfile = My.Computer.FileSystem.ReadAllText(TextBox43.Text, System.Text.Encoding.Default)
         progr = progr + 1
         ProgressBar1.Value = progr
-        logtext = ""
+        header = ""
         ik = 0
         n = 0
         countproblemCityIdx = 0
@@ -412,7 +402,7 @@ Partial Public Class Form1
         ' -1 and the next call throws.
         ik = readfile.IndexOf("[POI]", 0)
         n = readfile.LastIndexOf(vbNewLine & vbNewLine, ik)
-        logtext = readfile.Substring(0, n)
+        header = readfile.Substring(0, n)
 
         Application.DoEvents()
         Label18.Refresh()
@@ -426,7 +416,7 @@ Partial Public Class Form1
         countproblemCityIdx = 0
         countproblemno_city = 0
         k1 = 0
-        citylol = New StringBuilder
+        cityIdxLog = New StringBuilder
         bezcity = New StringBuilder
 
         If CheckBox22.Checked = True And TextBox44.Text <> Nothing Then
@@ -435,7 +425,7 @@ Partial Public Class Form1
             Label18.Text = "Сохраняем карту..."
 
             ' The header is written with overwrite first, and the blocks are appended after it.
-            My.Computer.FileSystem.WriteAllText(TextBox44.Text, logtext.ToString, False, System.Text.Encoding.Default)
+            My.Computer.FileSystem.WriteAllText(TextBox44.Text, header, False, System.Text.Encoding.Default)
         End If
 
         progr = progr + 1
@@ -446,38 +436,32 @@ Partial Public Class Form1
             progr = progr + 1
             ProgressBar1.Value = progr
 
-            Dim hashInkart_httype As String
-            Dim hashvyhodnoy As String
-            Dim hasharezya3 As String = ""
-            Dim hasharezya4 As String = ""
+            Dim block As String
+            Dim cityType As String
             ' Blank lines are dropped so each block is written with exactly the separators added
             ' below.
-            hashInkart_httype = a(l).Replace(vbNewLine & vbNewLine, "")
-            If hashInkart_httype.IndexOf("[POI]") <> -1 Then
+            block = a(l).Replace(vbNewLine & vbNewLine, "")
+            If block.IndexOf("[POI]") <> -1 Then
                 ' Only these Type codes, in lowercase hex and followed directly by CRLF, count as
                 ' settlement POIs. Type=0x1000 is not taken for Type=0x100 because the CRLF must
                 ' follow.
-                hashvyhodnoy = Regex.Match(hashInkart_httype, "Type=0x100\r\n|Type=0x200\r\n|Type=0x300\r\n|Type=0x400\r\n|Type=0x500\r\n|Type=0x600\r\n|Type=0x700\r\n|Type=0x800\r\n|Type=0x900\r\n|Type=0xa00\r\n|Type=0xb00\r\n|Type=0xc00\r\n|Type=0xd00\r\n|Type=0xe00\r\n|Type=0xf00\r\n|Type=0x1000\r\n|Type=0x1100\r\n").ToString
-                If hashvyhodnoy <> "" Then
-                    If hashInkart_httype.IndexOf("CityIdx=") <> -1 Then
+                cityType = Regex.Match(block, "Type=0x100\r\n|Type=0x200\r\n|Type=0x300\r\n|Type=0x400\r\n|Type=0x500\r\n|Type=0x600\r\n|Type=0x700\r\n|Type=0x800\r\n|Type=0x900\r\n|Type=0xa00\r\n|Type=0xb00\r\n|Type=0xc00\r\n|Type=0xd00\r\n|Type=0xe00\r\n|Type=0xf00\r\n|Type=0x1000\r\n|Type=0x1100\r\n").ToString
+                If cityType <> "" Then
+                    If block.IndexOf("CityIdx=") <> -1 Then
                         ' The log keeps the block as found, before any fix.
-                        citylol.Append(hashInkart_httype & vbNewLine)
+                        cityIdxLog.Append(block & vbNewLine)
                         If CheckBox22.Checked = True And CheckBox23.Checked = True Then
-                            hasharezya3 = Regex.Replace(hashInkart_httype, "CityIdx=\d*" & vbNewLine, "")
-                            ' Replacing the whole string with the result amounts to assigning it.
-                            hashInkart_httype = hashInkart_httype.Replace(hashInkart_httype, hasharezya3)
+                            block = Regex.Replace(block, "CityIdx=\d*" & vbNewLine, "")
                         End If
                         countproblemCityIdx = countproblemCityIdx + 1
                     End If
                     ' This is tested after the CityIdx fix. City=Y goes right after the Type line,
                     ' and the pattern needs a line break before Type, so Type must not be the
                     ' first line.
-                    If hashInkart_httype.IndexOf("City=Y") = -1 Then
-                        bezcity.Append(hashInkart_httype & vbNewLine)
+                    If block.IndexOf("City=Y") = -1 Then
+                        bezcity.Append(block & vbNewLine)
                         If CheckBox22.Checked = True And CheckBox24.Checked = True Then
-                            hasharezya4 = Regex.Replace(hashInkart_httype, vbNewLine & "(?<idx>Type=.*)" & vbNewLine, vbNewLine & "${idx}" & vbNewLine & "City=Y" & vbNewLine)
-
-                            hashInkart_httype = hashInkart_httype.Replace(hashInkart_httype, hasharezya4)
+                            block = Regex.Replace(block, vbNewLine & "(?<idx>Type=.*)" & vbNewLine, vbNewLine & "${idx}" & vbNewLine & "City=Y" & vbNewLine)
                         End If
                         countproblemno_city = countproblemno_city + 1
                     End If
@@ -486,17 +470,17 @@ Partial Public Class Form1
             End If
             If CheckBox22.Checked = True And TextBox44.Text <> "" Then
                 ' Every block, settlement or not, is copied. The text after the last [END] is not.
-                My.Computer.FileSystem.WriteAllText(TextBox44.Text, vbNewLine & hashInkart_httype & "[END]" & vbNewLine, True, System.Text.Encoding.Default)
+                My.Computer.FileSystem.WriteAllText(TextBox44.Text, vbNewLine & block & "[END]" & vbNewLine, True, System.Text.Encoding.Default)
             End If
 
         Next
-        Dim hashotchet1 As String
-        Dim hashotchet2 As String
-        hashotchet1 = "Лог-файл утилиты mpUlilities вкладки Города" & vbNewLine & _
+        Dim logHead1 As String
+        Dim logHead2 As String
+        logHead1 = "Лог-файл утилиты mpUlilities вкладки Города" & vbNewLine & _
         "Обработан файл " & TextBox43.Text & vbNewLine & "Дата обработки " & DateTime.Now & vbNewLine & _
         vbNewLine & "Найдено POI городов " & k1 & vbNewLine & vbNewLine & _
         "------------------------------------------------------------------------------------------------" & vbNewLine & "Найдено " & countproblemCityIdx & " проблемных POI с параметром CityIdx=" & vbNewLine & vbNewLine
-        hashotchet2 = "------------------------------------------------------------------------------------------------" & vbNewLine & "Найдено не проиндексированных блоков POI " & countproblemno_city & _
+        logHead2 = "------------------------------------------------------------------------------------------------" & vbNewLine & "Найдено не проиндексированных блоков POI " & countproblemno_city & _
         " без параметра City=Y" & vbNewLine & vbNewLine
 
         Application.DoEvents()
@@ -504,7 +488,7 @@ Partial Public Class Form1
         Label18.Text = "Сохраняем лог-файл..."
         ' The log is overwritten on each run. It lists the CityIdx blocks, then those without
         ' City=Y, and a block can appear in both.
-        My.Computer.FileSystem.WriteAllText(TextBox42.Text, hashotchet1 & citylol.ToString & hashotchet2 & bezcity.ToString, False, System.Text.Encoding.Default)
+        My.Computer.FileSystem.WriteAllText(TextBox42.Text, logHead1 & cityIdxLog.ToString & logHead2 & bezcity.ToString, False, System.Text.Encoding.Default)
         progr = progr + 1
         ProgressBar1.Value = progr
         Me.Cursor = Cursors.Default
