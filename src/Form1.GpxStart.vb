@@ -22,8 +22,8 @@ Partial Public Class Form1
         Dim t1 As Date = Date.Now
         Dim dArray1() As String
         Dim dArray2() As String
-        Dim dArray3() As String
-        Dim dArray4() As String
+        Dim fields() As String
+        Dim records() As String
         Dim dd As Integer
         Dim k As Integer
         Dim s As String
@@ -53,24 +53,24 @@ Partial Public Class Form1
 
         xmlnode = xmld.DocumentElement
         Dim postcod As String
-        Dim tmpstr2 As String
-        Dim tmpstr3 As String
-        Dim tmpstr4 As String
-        Dim tmpstr5 As String
-        Dim tmpstr6 As String
-        Dim tmpstr7 As String
+        Dim mapPois As String
+        Dim poiHead As String
+        Dim poiData As String
+        Dim poiEnd As String
+        Dim wptHeader As String
+        Dim pltHeader As String
 
 
         s = ""
         postcod = ""
-        tmpstr2 = vbCrLf
-        tmpstr3 = "[POI]" & vbCrLf & "Type=0x1704" & vbCrLf & "Label="
-        tmpstr4 = vbCrLf & "Data0=("
-        tmpstr5 = ")" & vbCrLf & "[END]" & vbCrLf & vbCrLf
+        mapPois = vbCrLf
+        poiHead = "[POI]" & vbCrLf & "Type=0x1704" & vbCrLf & "Label="
+        poiData = vbCrLf & "Data0=("
+        poiEnd = ")" & vbCrLf & "[END]" & vbCrLf & vbCrLf
 
         ' Headers for the waypoint and track output files.
-        tmpstr6 = "OziExplorer Waypoint File Version 1.1" & vbCrLf & "WGS 84" & vbCrLf & "Reserved 2" & vbCrLf & "garmin" & vbCrLf
-        tmpstr7 = "OziExplorer Track Point File Version 2.1" & vbCrLf & "WGS 84" & vbCrLf & "Altitude is in Feet" & vbCrLf & "Reserved 3" & vbCrLf
+        wptHeader = "OziExplorer Waypoint File Version 1.1" & vbCrLf & "WGS 84" & vbCrLf & "Reserved 2" & vbCrLf & "garmin" & vbCrLf
+        pltHeader = "OziExplorer Track Point File Version 2.1" & vbCrLf & "WGS 84" & vbCrLf & "Altitude is in Feet" & vbCrLf & "Reserved 3" & vbCrLf
         dd = 0
         m1 = 0
 
@@ -92,7 +92,7 @@ Partial Public Class Form1
         Dim s1 As Integer
         Dim p1 As Integer
         Dim line As String
-        Dim i1 As String
+        Dim mapText As String
         Dim gpxpoi As String
 
         ' Only direct children of the root are visited. wpt and trk are handled, and every other
@@ -114,7 +114,7 @@ Partial Public Class Form1
                         ' Commas become dots because the record is later split on commas.
                         cont = CStr(dd) + "," + Replace(xmlnode.Attributes(0).Value, ",", ".") + "," + Replace(xmlnode.Attributes(1).Value, ",", ".") + ","
 
-                        For k = 0 To xmlnode.ChildNodes.Count.ToString() - 1
+                        For k = 0 To xmlnode.ChildNodes.Count - 1
                             If xmlnode.ChildNodes(k).Name = "name" Then
                                 ' The name text ends the record. postcod keeps it as the label of
                                 ' the mp POI section; a waypoint without a name gets an empty one.
@@ -126,7 +126,7 @@ Partial Public Class Form1
                         ' Each waypoint becomes a Polish-format POI section. A name Home at 55.75,
                         ' 37.61 gives "[POI]", "Type=0x1704", "Label=Home", "Data0=(55.75,37.61)",
                         ' "[END]" and a blank line.
-                        tmpstr2 = tmpstr2 + tmpstr3 + postcod + tmpstr4 + Replace(xmlnode.Attributes(0).Value, ",", ".") + "," + Replace(xmlnode.Attributes(1).Value, ",", ".") + tmpstr5
+                        mapPois = mapPois + poiHead + postcod + poiData + Replace(xmlnode.Attributes(0).Value, ",", ".") + "," + Replace(xmlnode.Attributes(1).Value, ",", ".") + poiEnd
                     End If
 
 
@@ -156,9 +156,9 @@ Partial Public Class Form1
                         Dim tpt As Integer
 
                         ' Child 0 is the name, so the points are read once, from child 1.
-                        For s1 = 1 To xmlnode.ChildNodes.Count.ToString() - 1
+                        For s1 = 1 To xmlnode.ChildNodes.Count - 1
 
-                            For p1 = 0 To xmlnode.ChildNodes(s1).ChildNodes.Count.ToString() - 1
+                            For p1 = 0 To xmlnode.ChildNodes(s1).ChildNodes.Count - 1
 
                                 m1 = m1 + 1
 
@@ -229,7 +229,7 @@ Partial Public Class Form1
                         vs = "0,3,255," + trackName + ",0,0,2,8421376" & vbCrLf
                         ' The track info line and then the point count go after the header, ahead
                         ' of the point lines.
-                        tmpstr7 = tmpstr7 + vs + CStr(tpt) & vbCrLf
+                        pltHeader = pltHeader + vs + CStr(tpt) & vbCrLf
 
                     End If
 
@@ -243,11 +243,11 @@ Partial Public Class Form1
                         ' One file per trk, named after the track. GetFileName keeps only the part
                         ' after the last path separator. Tracks with the same name overwrite each
                         ' other's file.
-                        My.Computer.FileSystem.WriteAllText(TextBox10.Text + "\" & System.IO.Path.GetFileName(trackName), tmpstr7 & gpxtr, False, System.Text.Encoding.Default)
+                        My.Computer.FileSystem.WriteAllText(TextBox10.Text + "\" & System.IO.Path.GetFileName(trackName), pltHeader & gpxtr, False, System.Text.Encoding.Default)
                     End If
                     ' The header is reset after every trk so each track file holds only its own
                     ' info lines. Keep this text identical to the initial header.
-                    tmpstr7 = "OziExplorer Track Point File Version 2.1" & vbCrLf & "WGS 84" & vbCrLf & "Altitude is in Feet" & vbCrLf & "Reserved 3" & vbCrLf
+                    pltHeader = "OziExplorer Track Point File Version 2.1" & vbCrLf & "WGS 84" & vbCrLf & "Altitude is in Feet" & vbCrLf & "Reserved 3" & vbCrLf
 
 
             End Select
@@ -256,7 +256,7 @@ Partial Public Class Form1
 
         ProgressBar1.Value = 3
         ' With waypoints turned off, the written .wpt file holds only this header.
-        gpxpoi = tmpstr6
+        gpxpoi = wptHeader
 
         If CheckBox8.Checked = True Then
 
@@ -266,16 +266,16 @@ Partial Public Class Form1
 
             ' The record list ends with vbCrLf, so the last split item is empty, and the check
             ' below drops it.
-            dArray4 = Split(s, vbCrLf)
-            For Each line In dArray4
-                dArray3 = Split(line, ",")
-                If dArray3(0) <> "" Then
+            records = Split(s, vbCrLf)
+            For Each line In records
+                fields = Split(line, ",")
+                If fields(0) <> "" Then
 
                     ' Record fields are number, lat, lon, name, and they are written as number,
                     ' name, lat, lon. The name is written twice, as name and as description.
                     ' Because the record is split on commas, a name containing a comma is cut at
                     ' its first comma.
-                    gpxpoi = gpxpoi + dArray3(0) + "," + dArray3(3) + "," + dArray3(1) + "," + dArray3(2) + ",39302.8942633,  109, 0, 4,         0,   65535," + dArray3(3) + ", 0, 0,    0,   -777,11, 0,17,0,10.0,2,,," & vbCrLf
+                    gpxpoi = gpxpoi + fields(0) + "," + fields(3) + "," + fields(1) + "," + fields(2) + ",39302.8942633,  109, 0, 4,         0,   65535," + fields(3) + ", 0, 0,    0,   -777,11, 0,17,0,10.0,2,,," & vbCrLf
 
                 End If
             Next
@@ -292,14 +292,13 @@ Partial Public Class Form1
 
         If CheckBox10.Checked Then
 
-            i1 = TextBox17.Text
             Application.DoEvents()
             Label18.Refresh()
             Label18.Text = "Считываем файл mp..."
 
             ' The whole source is read before writing, so the source and target may be the same
             ' file.
-            i1 = My.Computer.FileSystem.ReadAllText(TextBox17.Text, System.Text.Encoding.Default)
+            mapText = My.Computer.FileSystem.ReadAllText(TextBox17.Text, System.Text.Encoding.Default)
 
 
             Application.DoEvents()
@@ -307,10 +306,10 @@ Partial Public Class Form1
             Label18.Text = "Сохраняем в файл mp точки..."
 
 
-            ' tmpstr2 starts with vbCrLf so the first [POI] begins on its own line even when the
+            ' mapPois starts with vbCrLf so the first [POI] begins on its own line even when the
             ' source lacks a final line break. Without waypoints it holds only that line break.
             ' Encoding.Default is the system ANSI code page, as for every file here.
-            My.Computer.FileSystem.WriteAllText(TextBox18.Text, i1 + tmpstr2, False, System.Text.Encoding.Default)
+            My.Computer.FileSystem.WriteAllText(TextBox18.Text, mapText + mapPois, False, System.Text.Encoding.Default)
         End If
 
 
@@ -401,25 +400,25 @@ Partial Public Class Form1
 
     Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
-        Dim ом As System.Reflection.Assembly
-        ом = System.Reflection.Assembly.GetExecutingAssembly()
+        Dim executingAssembly As System.Reflection.Assembly
+        executingAssembly = System.Reflection.Assembly.GetExecutingAssembly()
 
         Dim v As System.Version
-        v = ом.GetName().Version
+        v = executingAssembly.GetName().Version
         ' The window title shows the assembly version.
         Me.Text = " mpUtilities v." + v.ToString()
         TextBox23.Text = Application.StartupPath + "\changetyp.cfg"
         TextBox26.Text = Application.StartupPath + "\log_line.txt"
         Dim cont As String
         Dim tmpstr As String
-        Dim egist As Boolean
+        Dim exists As Boolean
         cont = ""
         tmpstr = ""
         ' The file is kept in Application.StartupPath, where the utility reads it. An existing file
         ' is never overwritten, so user edits survive, and a deleted file is recreated with these
         ' defaults.
-        egist = My.Computer.FileSystem.FileExists(Application.StartupPath + "\changetyp.cfg")
-        If egist = False Then
+        exists = My.Computer.FileSystem.FileExists(Application.StartupPath + "\changetyp.cfg")
+        If exists = False Then
 
             cont = "; mpUtilities утилита Типы" & vbCrLf & _
                    ";Замена типов Навител=Гармин" & vbCrLf & _
@@ -543,8 +542,8 @@ Partial Public Class Form1
         End If
 
         ' Same rule as for changetyp.cfg: the file is written only when it is missing.
-        egist = My.Computer.FileSystem.FileExists(Application.StartupPath + "\perevod.cfg")
-        If egist = False Then
+        exists = My.Computer.FileSystem.FileExists(Application.StartupPath + "\perevod.cfg")
+        If exists = False Then
             ' Items in paired lines line up by position. For example, ua lists І,і,Ї,ї and en
             ' gives I,i,I,i for them.
             tmpstr = "uaruLow=а,б,в,г,д,е,ё,ж,з,и,й,к,л,м,н,о,п,р,с,т,у,ф,х,ц,ч,ш,щ,ъ,ы,ь,э,ю,я,ї,і,є,ґ" & vbCrLf & _
