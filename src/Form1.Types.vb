@@ -1,6 +1,3 @@
-Imports System.IO.Path
-Imports System.Text
-
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
@@ -21,22 +18,21 @@ Partial Public Class Form1
         Me.Cursor = Cursors.WaitCursor
 
 
-        Dim cont, LN241, PL241, PL241polig, LN241polig, LNID241, LNID241polig, LNID41, LNID41polig, nods As Integer
-        Dim i3
+        Dim cont, poisRetyped, linesRetyped, polygonsRetyped, linesToPolygons, lineTypesDeleted, polygonTypesDeleted, poiTypesDeleted, polygonsToLines, nods As Integer
+        Dim i3 As Integer
         cont = 0
-        PL241 = 0
-        PL241polig = 0
-        LN241 = 0
-        LNID241 = 0
-        LNID241polig = 0
-        LNID41 = 0
+        linesRetyped = 0
+        polygonsRetyped = 0
+        poisRetyped = 0
+        lineTypesDeleted = 0
+        polygonTypesDeleted = 0
+        poiTypesDeleted = 0
         nods = 0
-        LN241polig = 0
-        LNID41polig = 0
+        linesToPolygons = 0
+        polygonsToLines = 0
 
         Dim secarray As New ArrayList
         Dim nodarr As New ArrayList
-        Dim secs As New ArrayList
 
         ProgressBar1.Minimum = 0
         ProgressBar1.Value = 0
@@ -95,21 +91,21 @@ Partial Public Class Form1
                         Dim numb As String() = Split(cfg2(i3), ";")
                         Dim knob As String() = Split(Trim(numb(0)), "=")
                         ' Replacements match only where the header is directly followed by its
-                        ' whole Type line, so Type=0x4 does not hit Type=0x46. PL241, PL241polig and
-                        ' LN241 count config entries applied, not objects changed.
+                        ' whole Type line, so Type=0x4 does not hit Type=0x46. linesRetyped, polygonsRetyped and
+                        ' poisRetyped count config entries applied, not objects changed.
                         If Tag = "[POLYLINE]" And knob(0) <> "" Then
                             MainFile = Replace(MainFile, "[POLYLINE]" & vbCrLf & "Type=" & Trim(knob(0)) & vbCrLf, "[POLYLINE]" & vbCrLf & "Type=" & Trim(knob(1)) & vbCrLf)
-                            PL241 = PL241 + 1
+                            linesRetyped = linesRetyped + 1
                         End If
 
                         If Tag = "[POLYGON]" And knob(0) <> "" Then
                             MainFile = Replace(MainFile, "[POLYGON]" & vbCrLf & "Type=" & Trim(knob(0)) & vbCrLf, "[POLYGON]" & vbCrLf & "Type=" & Trim(knob(1)) & vbCrLf)
-                            PL241polig = PL241polig + 1
+                            polygonsRetyped = polygonsRetyped + 1
                         End If
 
                         If Tag = "[POI]" And knob(0) <> "" Then
                             MainFile = Replace(MainFile, "[POI]" & vbCrLf & "Type=" & Trim(knob(0)) & vbCrLf, "[POI]" & vbCrLf & "Type=" & Trim(knob(1)) & vbCrLf)
-                            LN241 = LN241 + 1
+                            poisRetyped = poisRetyped + 1
                         End If
 
                     End If
@@ -126,7 +122,7 @@ Partial Public Class Form1
                             ' The trailing vbCrLf makes the whole Type line match, so Type=0x1
                             ' does not hit Type=0x10.
                             MainFile = MainFile.Replace("[POLYLINE]" & vbCrLf & "Type=" & Trim(knob(0)) & vbCrLf, "[POLYGON]" & vbCrLf & "Type=" & Trim(knob(1)) & vbCrLf)
-                            LN241polig = LN241polig + 1
+                            linesToPolygons = linesToPolygons + 1
                         End If
 
                         If Tag = "[CHNPOL2LIN]" And knob(0) <> "" Then
@@ -183,7 +179,7 @@ Partial Public Class Form1
                                 gen = startPos + 2
                             End While
 
-                            LNID41polig = LNID41polig + 1
+                            polygonsToLines = polygonsToLines + 1
                         End If
                     End If
 
@@ -198,20 +194,20 @@ Partial Public Class Form1
                             ' DeleteTags receives the header and whole Type line and "[END]" as the
                             ' block end markers.
                             MainFile = DeleteTags(MainFile, "[POLYLINE]" & vbCrLf & "Type=" & Trim(delidtyp) & vbCrLf, "[END]")
-                            LNID241 = LNID241 + 1
+                            lineTypesDeleted = lineTypesDeleted + 1
                         End If
 
                         If Tag = "[DELPOLYGON]" And delidtyp <> "" Then
 
                             MainFile = DeleteTags(MainFile, "[POLYGON]" & vbCrLf & "Type=" & Trim(delidtyp) & vbCrLf, "[END]")
-                            LNID241polig = LNID241polig + 1
+                            polygonTypesDeleted = polygonTypesDeleted + 1
                         End If
 
 
                         If Tag = "[DELPOI]" And delidtyp <> "" Then
 
                             MainFile = DeleteTags(MainFile, "[POI]" & vbCrLf & "Type=" & Trim(delidtyp) & vbCrLf, "[END]")
-                            LNID41 = LNID41 + 1
+                            poiTypesDeleted = poiTypesDeleted + 1
                         End If
 
                     End If
@@ -247,38 +243,34 @@ Partial Public Class Form1
                             Application.DoEvents()
                             Label18.Refresh()
                             Label18.Text = "Удаляем узлы..."
-                            Dim ppp1 As String = ""
-                            For Each ppp1 In secarray
+                            Dim block As String = ""
+                            For Each block In secarray
 
                                 start1 = 1
                                 end1 = 1
                                 While start1 > 0 And end1 > 0
-                                    Dim nod As String = ""
                                     ' Every line starting with "Nod" is removed, together with the
                                     ' CRLF before it. The loop repeats until none is left in the block.
-                                    If end1 > 0 Then start1 = ppp1.IndexOf(vbCrLf & "Nod")
+                                    If end1 > 0 Then start1 = block.IndexOf(vbCrLf & "Nod")
                                     If start1 > 0 Then
-                                        end1 = ppp1.IndexOf(vbCrLf, start1 + 1)
-                                        nod = ppp1.Substring(start1, end1 - start1)
+                                        end1 = block.IndexOf(vbCrLf, start1 + 1)
 
-                                        ppp1 = ppp1.Remove(start1, end1 - start1)
+                                        block = block.Remove(start1, end1 - start1)
                                     End If
                                 End While
 
                                 start1 = 1
                                 end1 = 1
-                                Dim routepar As String = ""
                                 ' Only the first RouteParam line of the block is removed.
-                                If end1 > 0 Then start1 = ppp1.IndexOf("RouteParam=")
+                                If end1 > 0 Then start1 = block.IndexOf("RouteParam=")
                                 If start1 > 0 Then
-                                    end1 = ppp1.IndexOf(vbCrLf, start1 + 1)
-                                    routepar = ppp1.Substring(start1, end1 - start1 + 2)
-                                    ppp1 = ppp1.Remove(start1, end1 - start1 + 2)
+                                    end1 = block.IndexOf(vbCrLf, start1 + 1)
+                                    block = block.Remove(start1, end1 - start1 + 2)
                                 End If
 
                                 ' nodarr stays index-aligned with secarray: entry n is the cleaned
                                 ' copy of block n.
-                                nodarr.Add(ppp1)
+                                nodarr.Add(block)
 
                             Next
 
@@ -321,7 +313,7 @@ Partial Public Class Form1
         Dim dtend As DateTime = DateTime.Now
 
 
-        MsgBox("          ЗАВЕРШИЛИ!" & vbCrLf & vbCrLf & "Заменено линий - " & PL241 & vbCrLf & "Заменено полигонов - " & PL241polig & vbCrLf & "Заменено POI - " & LN241 & vbCrLf & vbCrLf & "Заменено линий на пол - " & LN241polig & vbCrLf & "Заменено полиг на лин - " & LNID41polig & vbCrLf & vbCrLf & "Удалено типов линий - " & LNID241 & vbCrLf & "Удалено типов полигонов - " & LNID241polig & vbCrLf & "Удалено типов POI - " & LNID41 & vbCrLf & vbCrLf & "Убраны ноды в типах линий - " & nods & vbCrLf & vbCrLf & "Время обработки " & rengtime(dtbegin, dtend))
+        MsgBox("          ЗАВЕРШИЛИ!" & vbCrLf & vbCrLf & "Заменено линий - " & linesRetyped & vbCrLf & "Заменено полигонов - " & polygonsRetyped & vbCrLf & "Заменено POI - " & poisRetyped & vbCrLf & vbCrLf & "Заменено линий на пол - " & linesToPolygons & vbCrLf & "Заменено полиг на лин - " & polygonsToLines & vbCrLf & vbCrLf & "Удалено типов линий - " & lineTypesDeleted & vbCrLf & "Удалено типов полигонов - " & polygonTypesDeleted & vbCrLf & "Удалено типов POI - " & poiTypesDeleted & vbCrLf & vbCrLf & "Убраны ноды в типах линий - " & nods & vbCrLf & vbCrLf & "Время обработки " & rengtime(dtbegin, dtend))
         ProgressBar1.Value = 0
         Label18.Text = " "
         Label18.Refresh()
