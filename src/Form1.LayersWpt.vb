@@ -133,7 +133,7 @@ Partial Public Class Form1
                                         ' IndexOf gives -1 and Substring throws. proba runs from the
                                         ' header up to, not including, [END].
                                         b = mapgps.IndexOf("[END]", a)
-                                        proba = mapgps.Substring(a, CType(b - a, Integer))
+                                        proba = mapgps.Substring(a, b - a)
                                         ' Each Data0= in the block becomes DataN= with N the rule's
                                         ' From level. For example, rule "0x0016,1,3" gives Data1= and
                                         ' EndLevel=3.
@@ -157,7 +157,7 @@ Partial Public Class Form1
                                     a = mapgps.IndexOf("[POLYGON]" & vbCrLf & "Type=" & Trim(strs1(0)) & vbCrLf, b)
                                     If a > 0 Then
                                         b = mapgps.IndexOf("[END]", a)
-                                        proba = mapgps.Substring(a, CType(b - a, Integer))
+                                        proba = mapgps.Substring(a, b - a)
                                         zamena = proba.Replace("Data0=", "Data" & Trim(strs1(1)) & "=")
                                         zamena = zamena.Replace("[POLYGON]" & vbCrLf & "Type=" & Trim(strs1(0)) & vbCrLf, "[POLYGON]" & vbCrLf & "Type=" & Trim(strs1(0)) & vbCrLf & "EndLevel=" & Trim(strs1(2)) & vbCrLf)
                                         mapgps = mapgps.Replace(proba, zamena)
@@ -170,7 +170,7 @@ Partial Public Class Form1
                                     a = mapgps.IndexOf("[POI]" & vbCrLf & "Type=" & Trim(strs1(0)) & vbCrLf, b)
                                     If a > 0 Then
                                         b = mapgps.IndexOf("[END]", a)
-                                        proba = mapgps.Substring(a, CType(b - a, Integer))
+                                        proba = mapgps.Substring(a, b - a)
                                         zamena = proba.Replace("Data0=", "Data" & Trim(strs1(1)) & "=")
                                         zamena = zamena.Replace("[POI]" & vbCrLf & "Type=" & Trim(strs1(0)) & vbCrLf, "[POI]" & vbCrLf & "Type=" & Trim(strs1(0)) & vbCrLf & "EndLevel=" & Trim(strs1(2)) & vbCrLf)
                                         mapgps = mapgps.Replace(proba, zamena)
@@ -300,11 +300,11 @@ Partial Public Class Form1
     Function znach_toTransl(ByVal Sourcen As String, ByVal Lang As Integer, ByVal Caps As Integer, ByVal tabl As String()) As String
         Dim out1 As String()
         Dim perevod As String = ""
-        Dim samovar As String
+        Dim result As String
         Dim ruCap As String()
         Dim enCap As String()
         Dim ruenCap As String()
-        Dim a As Object
+        Dim a As Integer
 
         If Sourcen.IndexOf(";") <> 1 Then
             If Sourcen.IndexOf("=") > 0 Then
@@ -354,14 +354,14 @@ Partial Public Class Form1
                     Caps = 0
                     Lang = 0
                 End If
-                samovar = out1(0) & "=" & perevod
+                result = out1(0) & "=" & perevod
             Else
-                samovar = Sourcen
+                result = Sourcen
             End If
         Else
-            samovar = Sourcen
+            result = Sourcen
         End If
-        Return samovar
+        Return result
     End Function
 
     ''' <summary>
@@ -370,7 +370,7 @@ Partial Public Class Form1
     ''' </summary>
     Function all_toTransl(ByVal Sourcen As String, ByVal Lang As Integer, ByVal Caps As Integer, ByVal tabl As String()) As String
         Dim perevod As String = Sourcen
-        Dim samovar As String
+        Dim result As String
         Dim i As Integer = 0
         Dim ruCap As String()
         Dim enCap As String()
@@ -384,10 +384,10 @@ Partial Public Class Form1
             i = 0
             While i <= 36
                 If Lang = 1 Then
-                    perevod = perevod.Replace(ruCap(i).ToString, enCap(i).ToString)
+                    perevod = perevod.Replace(ruCap(i), enCap(i))
                 End If
                 If Lang = 2 Then
-                    perevod = perevod.Replace(ruCap(i).ToString, ruenCap(i).ToString)
+                    perevod = perevod.Replace(ruCap(i), ruenCap(i))
                 End If
                 i = i + 1
             End While
@@ -403,17 +403,17 @@ Partial Public Class Form1
             i = 0
             While i <= 73
                 If Lang = 1 Then
-                    perevod = perevod.Replace(uaruLow(i).ToString, uaenLow(i).ToString)
+                    perevod = perevod.Replace(uaruLow(i), uaenLow(i))
                 End If
                 If Lang = 2 Then
-                    perevod = perevod.Replace(uaruLow(i).ToString, ruenLow(i).ToString)
+                    perevod = perevod.Replace(uaruLow(i), ruenLow(i))
                 End If
                 i = i + 1
             End While
         End If
-        samovar = perevod
+        result = perevod
 
-        Return samovar
+        Return result
     End Function
 #End Region
 
