@@ -3,7 +3,7 @@ Imports System.Text.RegularExpressions
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
-    Public Function sechnod(ByVal Sourcen As String) As List(Of Integer)
+    Public Function FindNodeIds(ByVal Sourcen As String) As List(Of Integer)
         ' Nod lines give their third number, Nod= gives its value, and TraffPoints gives all three
         ' numbers. Each ID is kept once, in order of first appearance. Groups from alternatives
         ' that did not match hold "", which the checks below skip.
@@ -55,7 +55,7 @@ Partial Public Class Form1
         Return nods
     End Function
 
-    Public Function sechrod(ByVal Sourcen As String) As List(Of Integer)
+    Public Function FindRoadIds(ByVal Sourcen As String) As List(Of Integer)
         ' RoadID= values and both TraffRoads numbers are gathered, each once, in order of first
         ' appearance.
         Dim regex As Regex = New Regex("(RoadID=(?<rod>\d*)\s)|(TraffRoads=(?<traf1>\d*),(?<traf2>\d*))")
@@ -90,7 +90,7 @@ Partial Public Class Form1
         Return rod
     End Function
 
-    Public Function sechdblrod(ByVal Sourcen As String) As String
+    Public Function FindDoubleRoadIds(ByVal Sourcen As String) As String
         Dim regex As Regex = New Regex("RoadID=(?<rod>\d*)\s")
         Dim match As Match
         Dim MC As MatchCollection = regex.Matches(Sourcen)
@@ -119,13 +119,13 @@ Partial Public Class Form1
     ''' Example: 3725 seconds apart gives hour 1, min 62 - 60 = 2, sec 3725 - 3720 = 5, shown as
     ''' "1:02:05". Hours are not padded.
     ''' </summary>
-    Public Function rengtime(ByVal curdat As Date, ByVal curdat2 As Date)
+    Public Function rengtime(ByVal curdat As Date, ByVal curdat2 As Date) As String
         Dim outs As String
         Dim hour As String = DateDiff("H", curdat, curdat2)
         Dim min As String = DateDiff("n", curdat, curdat2) - 60 * DateDiff("h", curdat, curdat2)
         Dim sec As String = DateDiff("s", curdat, curdat2) - 60 * DateDiff("n", curdat, curdat2)
-        If min.Length = 1 Then min = CStr(0) & min
-        If sec.Length = 1 Then sec = CStr(0) & sec
+        If min.Length = 1 Then min = "0" & min
+        If sec.Length = 1 Then sec = "0" & sec
         outs = hour & ":" & min & ":" & sec
         Return outs
     End Function
@@ -259,7 +259,7 @@ Partial Public Class Form1
         Label18.Refresh()
         Label18.Text = "Ищем ID линий..."
 
-        retext = sechdblrod(sourcetxt)
+        retext = FindDoubleRoadIds(sourcetxt)
         outs = retext.Split(vbCr)
         ' In a CRLF file \s takes the CR at the end of each RoadID line and vbCrLf adds one more,
         ' so each reported line holds two CRs and the piece count is halved. With no duplicates
@@ -321,10 +321,9 @@ Partial Public Class Form1
         Label18.Text = "Ищем блоки..."
         Dim head As String = ""
         Dim tempBlock As String = ""
-        Dim arloblab As New List(Of String)
-        Dim sourcezbl() As String
-        Dim arloblock As New List(Of String)
-        Dim ind As New System.Text.StringBuilder
+        Dim labels As New List(Of String)
+        Dim blocks() As String
+        Dim addresses As New List(Of String)
         Dim ii, j As Integer
         Dim blocklength As Integer = 0
         ii = 0
@@ -355,60 +354,57 @@ Partial Public Class Form1
 
         ' Splitting on "[END]" leaves one last piece holding whatever follows the final [END].
         ' That piece is not a block, so it is not counted, indexed or written out.
-        sourcezbl = Split(sourcetxt.Substring(j, sourcetxt.Length - j), "[END]")
+        blocks = Split(sourcetxt.Substring(j, sourcetxt.Length - j), "[END]")
         q = q + 1
         ProgressBar1.Value = q
         Application.DoEvents()
         Label58.Refresh()
-        Label58.Text = "Всего блоков " & sourcezbl.Length - 1
+        Label58.Text = "Всего блоков " & blocks.Length - 1
 
 
         Dim indexfile As New System.Text.StringBuilder
-        Dim labstr As String = ""
-        Dim stradrstr As String = ""
-        Dim kstr As String = ""
 
         indexfile.Append("id" & ";typ" & ";city" & ";label" & ";address" & ";coordinates" & ";block" & vbCrLf)
         ' The seed entries take index 0 of both lists, so the block with ID N sits at index N.
         ' Together with the "^" fillers added in addbase, this makes "idN" point at the block that
         ' first used the same text.
-        arloblab.Add("labels")
-        arloblock.Add("adres")
+        labels.Add("labels")
+        addresses.Add("adres")
         My.Computer.FileSystem.WriteAllText(TextBox40.Text, head & vbCrLf, False, System.Text.Encoding.Default)
 
         q = q + 1
         ProgressBar1.Value = q
         ' Maximum is raised so that one step per block plus the final steps stay within range.
-        ProgressBar1.Maximum = q + sourcezbl.Length + 10
+        ProgressBar1.Maximum = q + blocks.Length + 10
         Dim polycount As Integer = 0
         ' Stops at Length - 2 to skip that trailing piece.
-        For k As Integer = 0 To sourcezbl.Length - 2
+        For k As Integer = 0 To blocks.Length - 2
             q = q + 1
             ProgressBar1.Value = q
 
             ' Blank-line pairs are stripped here and one CRLF is put back in front on writing, so
             ' blocks come out one blank line apart.
-            tempBlock = sourcezbl(k).Replace(vbCrLf & vbCrLf, "")
+            tempBlock = blocks(k).Replace(vbCrLf & vbCrLf, "")
             ' Only blocks with a Label= or StreetDesc= line are numbered. polycount is shared by
             ' all three types, so IDs run in one sequence across lines, areas and points, in file
             ' order.
             If CheckBox18.Checked = True And tempBlock.IndexOf("[POLYLINE]") <> -1 And (tempBlock.IndexOf("Label=") <> -1 Or tempBlock.IndexOf("StreetDesc=") <> -1) Then
                 polycount = polycount + 1
                 Dim temp As String = "[POLYLINE]"
-                tempBlock = addbase(polycount, tempBlock, arloblab, arloblock, indexfile, temp)
+                tempBlock = addbase(polycount, tempBlock, labels, addresses, indexfile, temp)
 
 
             End If
             If CheckBox20.Checked = True And tempBlock.IndexOf("[POLYGON]") <> -1 And (tempBlock.IndexOf("Label=") <> -1 Or tempBlock.IndexOf("StreetDesc=") <> -1) Then
                 polycount = polycount + 1
                 Dim temp As String = "[POLYGON]"
-                tempBlock = addbase(polycount, tempBlock, arloblab, arloblock, indexfile, temp)
+                tempBlock = addbase(polycount, tempBlock, labels, addresses, indexfile, temp)
 
             End If
             If CheckBox21.Checked = True And tempBlock.IndexOf("[POI]") <> -1 And (tempBlock.IndexOf("Label=") <> -1 Or tempBlock.IndexOf("StreetDesc=") <> -1) Then
                 polycount = polycount + 1
                 Dim temp As String = "[POI]"
-                tempBlock = addbase(polycount, tempBlock, arloblab, arloblock, indexfile, temp)
+                tempBlock = addbase(polycount, tempBlock, labels, addresses, indexfile, temp)
 
             End If
             ' The header write above used append False, so an existing output file is replaced
@@ -423,8 +419,8 @@ Partial Public Class Form1
         q = q + 1
         ProgressBar1.Value = q
 
-        If sourcezbl.Length > 0 Then
-            blocklength = sourcezbl.Length
+        If blocks.Length > 0 Then
+            blocklength = blocks.Length
         End If
 
         Cursor = Cursors.Default
@@ -450,7 +446,7 @@ Partial Public Class Form1
         Label63.Text = " "
 
     End Sub
-    Public Function addbase(ByVal i As Integer, ByVal tempBlock As String, ByVal lablock As List(Of String), ByVal adrlock As List(Of String), ByVal indexfile As System.Text.StringBuilder, ByVal nzblock As String)
+    Public Function addbase(ByVal i As Integer, ByVal tempBlock As String, ByVal lablock As List(Of String), ByVal adrlock As List(Of String), ByVal indexfile As System.Text.StringBuilder, ByVal nzblock As String) As String
         ' The ID line goes first in the block. Button51 strips these lines before renumbering, so
         ' a map that was already indexed gets new IDs instead of stacked ones.
         tempBlock = ";ID-block=" & i & vbCrLf & tempBlock
@@ -461,7 +457,7 @@ Partial Public Class Form1
         Dim tempekoord As String = ""
         ' For "CityIdx=12" the result is "12". With no CityIdx line the match is empty, and so is
         ' the city field.
-        Dim labstr As String = Replace(System.Text.RegularExpressions.Regex.Match(tempBlock, "CityIdx=(\d*)[^\r\n]").ToString, "CityIdx=", "")
+        Dim cityText As String = Replace(System.Text.RegularExpressions.Regex.Match(tempBlock, "CityIdx=(\d*)[^\r\n]").ToString, "CityIdx=", "")
         ' The closing [^\r\n] makes the match end on a visible character, so the CR of a CRLF line
         ' end is not taken in. For "Type=0x16" plus CRLF the result is "0x16". The CityIdx, Label
         ' and StreetDesc patterns work the same way.
@@ -503,7 +499,7 @@ Partial Public Class Form1
         Else
             adrlock.Add(arradr)
         End If
-        indexfile.Append(i & ";" & typstr & ";" & labstr & ";" & arlab & ";" & arradr & ";" & kstr & ";" & nzblock & vbCrLf)
+        indexfile.Append(i & ";" & typstr & ";" & cityText & ";" & arlab & ";" & arradr & ";" & kstr & ";" & nzblock & vbCrLf)
 
         Application.DoEvents()
         Label59.Refresh()

@@ -360,7 +360,7 @@ Partial Public Class Form1
             System.Windows.Forms.Application.DoEvents()
             Me.Label18.Refresh()
             Me.Label18.Text = "Ищем узлы..."
-            nodeIds = sechnod(mapText)
+            nodeIds = FindNodeIds(mapText)
             Me.ProgressBar1.Value = 3
             System.Windows.Forms.Application.DoEvents()
             Me.Label18.Refresh()
@@ -513,7 +513,7 @@ Partial Public Class Form1
             System.Windows.Forms.Application.DoEvents()
             Me.Label18.Refresh()
             Me.Label18.Text = "Ищем ID дороги..."
-            roadIds = sechrod(mapText)
+            roadIds = FindRoadIds(mapText)
             Me.ProgressBar1.Value = 8
             System.Windows.Forms.Application.DoEvents()
             Me.Label18.Refresh()
