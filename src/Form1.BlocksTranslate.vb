@@ -58,8 +58,8 @@ Partial Public Class Form1
         Dim PolyLineText As String
         Dim PolygonenText As String
         Dim DataFlag, LineCount, PolygonenCount As Integer
-        Dim znoroz_start As Integer
-        Dim next_znaroz_start As Integer
+        Dim search_start As Integer
+        Dim block_start As Integer
         Dim razdel As String
         Dim n, n1, n3, n_start As Integer
         n_start = 0
@@ -84,8 +84,8 @@ Partial Public Class Form1
         PolyLineText = ""
         LineCount = 0
         PolygonenCount = 0
-        znoroz_start = 1
-        next_znaroz_start = 1
+        search_start = 1
+        block_start = 1
         n = 1
         n1 = 1
         n3 = 1
@@ -104,18 +104,18 @@ Partial Public Class Form1
             Label18.Refresh()
             ' The loop ends when no further header is found or when a header has no "[END]" after
             ' it.
-            Do While next_znaroz_start > 0 And n3 > 0
+            Do While block_start > 0 And n3 > 0
                 If n3 > 0 Then
-                    next_znaroz_start = InStr(znoroz_start, FileText, "[POLYLINE]")
+                    block_start = InStr(search_start, FileText, "[POLYLINE]")
                 End If
-                If next_znaroz_start > 0 Then
-                    n3 = InStr(next_znaroz_start, FileText, "[END]")
+                If block_start > 0 Then
+                    n3 = InStr(block_start, FileText, "[END]")
                 End If
-                If next_znaroz_start > 0 And n3 > 0 Then
+                If block_start > 0 And n3 > 0 Then
                     ' The block runs from the header through the closing "[END]", and the +5 keeps
                     ' the five characters of "[END]". Example: header at 1 and "[END]" at 100 give
                     ' a length of 104, covering positions 1 to 104.
-                    CapsStr = FileText.Substring(next_znaroz_start - 1, n3 - next_znaroz_start + 5)
+                    CapsStr = FileText.Substring(block_start - 1, n3 - block_start + 5)
                     n1 = InStr(1, CapsStr, vbCrLf & "Data")
                     If n1 > 0 Then
                         ' A second CRLF + "Data" after the first means the object holds more than
@@ -157,8 +157,8 @@ Partial Public Class Form1
                                         ' line within the block, not only the first.
                                         CapsStr = Replace(CapsStr, str_type, "Type=" & TextBox12.Text)
                                         '  записываем в строку, из которой берем символы для перевода
-                                        FileText = FileText.Remove(next_znaroz_start - 1, oldtext_n)
-                                        FileText = FileText.Insert(next_znaroz_start - 1, addtext + CapsStr)
+                                        FileText = FileText.Remove(block_start - 1, oldtext_n)
+                                        FileText = FileText.Insert(block_start - 1, addtext + CapsStr)
                                     End If
                                 End If
 
@@ -188,8 +188,8 @@ Partial Public Class Form1
                                             n_start = addtext.Length
                                             CapsStr = Replace(CapsStr, str_type, "Type=" & TextBox12.Text)
                                             '  записываем в строку, из которой берем символы для перевода
-                                            FileText = FileText.Remove(next_znaroz_start - 1, oldtext_n)
-                                            FileText = FileText.Insert(next_znaroz_start - 1, addtext + CapsStr)
+                                            FileText = FileText.Remove(block_start - 1, oldtext_n)
+                                            FileText = FileText.Insert(block_start - 1, addtext + CapsStr)
                                         End If
                                     End If
                                     '----------------------
@@ -204,14 +204,14 @@ Partial Public Class Form1
                 ' comment line inserted in front of it, so the same header, now shifted by that
                 ' length, is not found again. Example: a header at 500 with a 20-character comment
                 ' moves to 520, and the search restarts at 522.
-                znoroz_start = next_znaroz_start + 2 + n_start
+                search_start = block_start + 2 + n_start
                 n_start = 0
             Loop
             ' Reset the search positions so the polygon pass scans from the start. It sees the
             ' text as already changed by the polyline pass.
-            next_znaroz_start = 1
+            block_start = 1
             n3 = 1
-            znoroz_start = 1
+            search_start = 1
         End If
         ProgressBar1.Value = 4
         '=============== ищем полигоны ================
@@ -219,15 +219,15 @@ Partial Public Class Form1
             System.Windows.Forms.Application.DoEvents()
             Label18.Text = "Ищем полигоны..."
             Label18.Refresh()
-            Do While next_znaroz_start > 0 And n3 > 0
+            Do While block_start > 0 And n3 > 0
                 If n3 > 0 Then
-                    next_znaroz_start = InStr(znoroz_start, FileText, "[POLYGON]")
+                    block_start = InStr(search_start, FileText, "[POLYGON]")
                 End If
-                If next_znaroz_start > 0 Then
-                    n3 = InStr(next_znaroz_start, FileText, "[END]")
+                If block_start > 0 Then
+                    n3 = InStr(block_start, FileText, "[END]")
                 End If
-                If next_znaroz_start > 0 And n3 > 0 Then
-                    CapsStr = FileText.Substring(next_znaroz_start - 1, n3 - next_znaroz_start + 5)
+                If block_start > 0 And n3 > 0 Then
+                    CapsStr = FileText.Substring(block_start - 1, n3 - block_start + 5)
                     n1 = InStr(1, CapsStr, vbCrLf & "Data")
                     If n1 > 0 Then
                         If InStr(n1 + 4, CapsStr, vbCrLf & "Data") > 0 Then
@@ -253,8 +253,8 @@ Partial Public Class Form1
                                     n_start = addtext.Length
                                     CapsStr = Replace(CapsStr, str_type, "Type=" & TextBox13.Text)
                                     '  записываем в строку, из которой берем символы для перевода
-                                    FileText = FileText.Remove(next_znaroz_start - 1, oldtext_n)
-                                    FileText = FileText.Insert(next_znaroz_start - 1, addtext + CapsStr)
+                                    FileText = FileText.Remove(block_start - 1, oldtext_n)
+                                    FileText = FileText.Insert(block_start - 1, addtext + CapsStr)
                                 End If
                             End If
 
@@ -265,12 +265,12 @@ Partial Public Class Form1
                     DataFlag = 0
                     oldtext_n = 0
                 End If
-                znoroz_start = next_znaroz_start + 2 + n_start
+                search_start = block_start + 2 + n_start
                 n_start = 0
             Loop
-            next_znaroz_start = 1
+            block_start = 1
             n3 = 1
-            znoroz_start = 1
+            search_start = 1
         End If
         ProgressBar1.Value = 5
         If LineCount = Nothing Then
@@ -430,7 +430,7 @@ Partial Public Class Form1
         ' passed to all_toTransl.
         FileText_ar = Split(My.Computer.FileSystem.ReadAllText(Application.StartupPath & "\perevod.cfg", Encoding.Default), vbCrLf)
         ProgressBar1.Value = 2
-        Dim ist_perev As Object
+        Dim ist_perev As Integer
         ' Progress starts at 2 and each stage adds one step to convert and one to save: upper case
         ' reaches 4, UA-EN 6, translit 8, all within the maximum of 10.
         ist_perev = 2
